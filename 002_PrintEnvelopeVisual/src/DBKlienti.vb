@@ -7,8 +7,8 @@ Imports System.Runtime.Serialization.Formatters.Binary
 
 Public Class DBPagesLabel
     Dim dsCommand As System.Data.OleDb.OleDbDataAdapter
-    Dim DBListPagesLabels_filename As String = Application.StartupPath() + "/PagesLabelsInch.xml"
-    Dim DBListPagesLabels_filename_old_mm As String = Application.StartupPath() + "/PagesLabels.xml"
+    Dim DBListPagesLabels_filename As String = System.Windows.Forms.Application.StartupPath() + "/PagesLabelsInch.xml"
+    Dim DBListPagesLabels_filename_old_mm As String = System.Windows.Forms.Application.StartupPath() + "/PagesLabels.xml"
     Dim oDataSet As DataSet = New DataSet
 
     Sub New()

@@ -412,21 +412,21 @@ Public Class DBVersion
                 ' Only the exact culture name cs-CZ gets Czech group names. Every other culture
                 ' gets the English names.
                 If System.Threading.Thread.CurrentThread.CurrentCulture.Name = "cs-CZ" Then
-                    oBatchExecution.SqlStatements.Add("INSERT INTO ""AddressGroup"" (GROUP_ID, ""GroupName"") VALUES ('0001', 'Úřady');")
-                    oBatchExecution.SqlStatements.Add("INSERT INTO ""AddressGroup"" (GROUP_ID, ""GroupName"") VALUES ('0002', 'Přátelé');")
-                    oBatchExecution.SqlStatements.Add("INSERT INTO ""AddressGroup"" (GROUP_ID, ""GroupName"") VALUES ('0003', 'Zákazníci');")
+                    oBatchExecution.AppendSqlStatements(ParsedScript("INSERT INTO ""AddressGroup"" (GROUP_ID, ""GroupName"") VALUES ('0001', 'Úřady');"))
+                    oBatchExecution.AppendSqlStatements(ParsedScript("INSERT INTO ""AddressGroup"" (GROUP_ID, ""GroupName"") VALUES ('0002', 'Přátelé');"))
+                    oBatchExecution.AppendSqlStatements(ParsedScript("INSERT INTO ""AddressGroup"" (GROUP_ID, ""GroupName"") VALUES ('0003', 'Zákazníci');"))
                 Else
-                    oBatchExecution.SqlStatements.Add("INSERT INTO ""AddressGroup"" (GROUP_ID, ""GroupName"") VALUES ('0001', 'Office');")
-                    oBatchExecution.SqlStatements.Add("INSERT INTO ""AddressGroup"" (GROUP_ID, ""GroupName"") VALUES ('0002', 'Friends');")
-                    oBatchExecution.SqlStatements.Add("INSERT INTO ""AddressGroup"" (GROUP_ID, ""GroupName"") VALUES ('0003', 'Customers');")
+                    oBatchExecution.AppendSqlStatements(ParsedScript("INSERT INTO ""AddressGroup"" (GROUP_ID, ""GroupName"") VALUES ('0001', 'Office');"))
+                    oBatchExecution.AppendSqlStatements(ParsedScript("INSERT INTO ""AddressGroup"" (GROUP_ID, ""GroupName"") VALUES ('0002', 'Friends');"))
+                    oBatchExecution.AppendSqlStatements(ParsedScript("INSERT INTO ""AddressGroup"" (GROUP_ID, ""GroupName"") VALUES ('0003', 'Customers');"))
                 End If
                 ' GROUP_ID '0003' refers to a sample group inserted above. The padded value
                 ' compares equal to '0003' because CHAR comparison ignores trailing spaces.
-                oBatchExecution.SqlStatements.Add("INSERT INTO ""Address"" (PRINT_COUNTRY, ID, GROUP_ID, TITUL_ZA, COMPANY, SALUTATION, NAME, SURNAME, HOUSE_NUMBER, STREET_NAME, LOCALITY, POSTAL_CODE, OFFICE_BOX_NUMBER, BUILDING, SUB_BUILDING, APARTMENT, FLOOR, STREET_TYPE, BUILDING_NUMBER, DEPENDENT_LOCALITY, DOUBLE_DEPENDENT_LOCALITY, PROVINCE_ABBREVIATION, PROVINCE, ID_STATE, URBANISATION, STREET_NUMBER, STREET_DIRECTION, CIVIC_NUMBER, UNIT_NUMBER) VALUES ('1', '1', '0003                   ', NULL, 'Sample Company                          ', 'Dear Sir            ', 'John                ', 'Brown               ', '3264a', 'Elizabeth', 'Fresno', '93650', '', '', '', '', '', NULL, '', '', '', 'CA', '', 'USA', ' ', '', '', '', '');")
-                oBatchExecution.SqlStatements.Add("INSERT INTO ""Address"" (PRINT_COUNTRY, ID, GROUP_ID, TITUL_ZA, COMPANY, SALUTATION, NAME, SURNAME, HOUSE_NUMBER, STREET_NAME, LOCALITY, POSTAL_CODE, OFFICE_BOX_NUMBER, BUILDING, SUB_BUILDING, APARTMENT, FLOOR, STREET_TYPE, BUILDING_NUMBER, DEPENDENT_LOCALITY, DOUBLE_DEPENDENT_LOCALITY, PROVINCE_ABBREVIATION, PROVINCE, ID_STATE, URBANISATION, STREET_NUMBER, STREET_DIRECTION, CIVIC_NUMBER, UNIT_NUMBER) VALUES ('1', '2', '0003', NULL, '', 'Pan.', 'Jan', 'Novák', '2', 'Lipová', 'Nové Město                                        ', '11000     ', '               ', '               ', '                              ', '               ', '               ', NULL, '               ', '                              ', '                              ', '          ', '                              ', 'CZE                           ', '                              ', '                              ', '                              ', '               ', '');")
+                oBatchExecution.AppendSqlStatements(ParsedScript("INSERT INTO ""Address"" (PRINT_COUNTRY, ID, GROUP_ID, TITUL_ZA, COMPANY, SALUTATION, NAME, SURNAME, HOUSE_NUMBER, STREET_NAME, LOCALITY, POSTAL_CODE, OFFICE_BOX_NUMBER, BUILDING, SUB_BUILDING, APARTMENT, FLOOR, STREET_TYPE, BUILDING_NUMBER, DEPENDENT_LOCALITY, DOUBLE_DEPENDENT_LOCALITY, PROVINCE_ABBREVIATION, PROVINCE, ID_STATE, URBANISATION, STREET_NUMBER, STREET_DIRECTION, CIVIC_NUMBER, UNIT_NUMBER) VALUES ('1', '1', '0003                   ', NULL, 'Sample Company                          ', 'Dear Sir            ', 'John                ', 'Brown               ', '3264a', 'Elizabeth', 'Fresno', '93650', '', '', '', '', '', NULL, '', '', '', 'CA', '', 'USA', ' ', '', '', '', '');"))
+                oBatchExecution.AppendSqlStatements(ParsedScript("INSERT INTO ""Address"" (PRINT_COUNTRY, ID, GROUP_ID, TITUL_ZA, COMPANY, SALUTATION, NAME, SURNAME, HOUSE_NUMBER, STREET_NAME, LOCALITY, POSTAL_CODE, OFFICE_BOX_NUMBER, BUILDING, SUB_BUILDING, APARTMENT, FLOOR, STREET_TYPE, BUILDING_NUMBER, DEPENDENT_LOCALITY, DOUBLE_DEPENDENT_LOCALITY, PROVINCE_ABBREVIATION, PROVINCE, ID_STATE, URBANISATION, STREET_NUMBER, STREET_DIRECTION, CIVIC_NUMBER, UNIT_NUMBER) VALUES ('1', '2', '0003', NULL, '', 'Pan.', 'Jan', 'Novák', '2', 'Lipová', 'Nové Město                                        ', '11000     ', '               ', '               ', '                              ', '               ', '               ', NULL, '               ', '                              ', '                              ', '          ', '                              ', 'CZE                           ', '                              ', '                              ', '                              ', '               ', '');"))
                 Call UserUnitDefault()
-                oBatchExecution.SqlStatements.Add("insert into SETTING (LANG,UNIT,DEFAULT_PRINT_COUNTRY) values ('" + Threading.Thread.CurrentThread.CurrentCulture.Name + "','" + IIf(UserUnit = SystemUnits.Inch, "inch", "mm") + "','" + "0" + "');")
-                oBatchExecution.SqlStatements.Add("Update ""VERSION"" SET STATUS='ostra';")
+                oBatchExecution.AppendSqlStatements(ParsedScript("insert into SETTING (LANG,UNIT,DEFAULT_PRINT_COUNTRY) values ('" + Threading.Thread.CurrentThread.CurrentCulture.Name + "','" + IIf(UserUnit = SystemUnits.Inch, "inch", "mm") + "','" + "0" + "');"))
+                oBatchExecution.AppendSqlStatements(ParsedScript("Update ""VERSION"" SET STATUS='ostra';"))
                 oBatchExecution.Execute()
                 oFbConnection.Close()
                 oFbConnection.Open()
@@ -486,5 +486,9 @@ Public Class DBVersion
         End If
     End Sub
 
+    Private Shared Function ParsedScript(ByVal sql As String) As FirebirdSql.Data.Isql.FbScript
+        ParsedScript = New FirebirdSql.Data.Isql.FbScript(sql)
+        ParsedScript.Parse()
+    End Function
 
 End Class

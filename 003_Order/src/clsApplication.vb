@@ -167,7 +167,7 @@ Public Class clsApplication
                 text = text.Substring(0, i) & Chr(Asc(text.Substring(i, 1)) + 1) & text.Substring(i + 1)
             Next
 
-            strData = "program=" & AplikaceName & "&respond=" & odpovedTyp & "&parameter1=" & URL.a(text, True)
+            strData = "program=" & AplikaceName & "&respond=" & odpovedTyp & "&parameter1=" & URL.Encode(text, True)
             bytes = System.Text.Encoding.ASCII.GetBytes(strData)
             WR.Method = "POST"
             WR.ContentLength = bytes.Length

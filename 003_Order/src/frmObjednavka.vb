@@ -149,17 +149,17 @@ Public Class frmObjednavka
             "JeToSestava=1" & _
             "&program=" & txtProgramName.Text & _
             txtVersion.Text & _
-            "&jmeno=" & URLEncodeClass.a(txtJmeno.Text, True) & _
-            "&prijmeni=" & URLEncodeClass.a(txtPrijmeni.Text, True) & _
-            "&firma=" & URLEncodeClass.a(txtNazevFirmy.Text, True) & _
-            "&ico=" & URLEncodeClass.a(txtIC.Text, True) & _
-            "&dico=" & URLEncodeClass.a(txtDIC.Text, True) & _
-            "&ulice=" & URLEncodeClass.a(txtUlice.Text, True) & _
-            "&mesto=" & URLEncodeClass.a(txtMesto.Text, True) & _
-            "&psc=" & URLEncodeClass.a(txtPSC.Text, True) & _
-            "&email=" & URLEncodeClass.a(txtEmail.Text, True) & _
-            "&cena=" & URLEncodeClass.a(txtCenaBezDPH.Text, True) & _
-            "&telefon=" & URLEncodeClass.a(txtPhone.Text, True)
+            "&jmeno=" & URLEncodeClass.Encode(txtJmeno.Text, True) & _
+            "&prijmeni=" & URLEncodeClass.Encode(txtPrijmeni.Text, True) & _
+            "&firma=" & URLEncodeClass.Encode(txtNazevFirmy.Text, True) & _
+            "&ico=" & URLEncodeClass.Encode(txtIC.Text, True) & _
+            "&dico=" & URLEncodeClass.Encode(txtDIC.Text, True) & _
+            "&ulice=" & URLEncodeClass.Encode(txtUlice.Text, True) & _
+            "&mesto=" & URLEncodeClass.Encode(txtMesto.Text, True) & _
+            "&psc=" & URLEncodeClass.Encode(txtPSC.Text, True) & _
+            "&email=" & URLEncodeClass.Encode(txtEmail.Text, True) & _
+            "&cena=" & URLEncodeClass.Encode(txtCenaBezDPH.Text, True) & _
+            "&telefon=" & URLEncodeClass.Encode(txtPhone.Text, True)
 
 
         ' Convert string to byte array
