@@ -1,5 +1,6 @@
 Imports System.Drawing
 Imports System.Drawing.Printing
+Namespace clsReportObalky
 Public Class C_ReportObalky
     ' Tato třída se používá pro sestavení tiskové sestavy
     Private PageCount As Integer = 0
@@ -258,7 +259,7 @@ Public Class C_ReportObalky
             If Receivers.SeznamAdres.Count = 0 Then
                 Receivers = Nothing
             Else
-                Receiver = Receivers.SeznamAdres(poradiAdresyVeSlozce - 1)
+                Receiver = Receivers.SeznamAdres.Item(poradiAdresyVeSlozce - 1)
             End If
         End If
         PrintReceiver(e)
@@ -279,3 +280,4 @@ Public Class C_ReportObalky
 
 
 End Class
+End Namespace
