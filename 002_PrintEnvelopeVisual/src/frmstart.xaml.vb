@@ -39,7 +39,7 @@ Partial Public Class frmStart
 #Region " ''' constructor/destructor "
 
 	Public Sub New()
-		If Threading.Thread.CurrentThread.CurrentCulture.Name.Substring(0, 2) = "cs" Then
+		If System.Threading.Thread.CurrentThread.CurrentCulture.Name.Substring(0, 2) = "cs" Then
 		End If
 
 		' Init runs before InitializeComponent, so it must not touch named controls, which are
@@ -61,7 +61,7 @@ Partial Public Class frmStart
 
 	Private Sub btnTutorial_Click(sender As Object, e As RoutedEventArgs) Handles btnTutorial.Click
 		' Only the exact culture name cs-CZ selects the first video.
-		If (Threading.Thread.CurrentThread.CurrentCulture.Name = "cs-CZ") Then
+		If (System.Threading.Thread.CurrentThread.CurrentCulture.Name = "cs-CZ") Then
 			OpenUrl("https://www.youtube.com/watch?v=mAQVMyTjGdU")
 		Else
 			OpenUrl("https://www.youtube.com/watch?v=DWYdFbyXgiw")
@@ -75,7 +75,7 @@ Partial Public Class frmStart
 			Process.Start(url)
 			Return True
 		Catch ex As Win32Exception When ex.ErrorCode = -2147467259
-			MsgBox(String.Format(Application.Culture, My.Resources.texty.nedostupny_soubor_url, url), , My.Application.Info.ProductName)
+			MsgBox(String.Format(My.Application.Culture, My.Resources.texty.nedostupny_soubor_url, url), , My.Application.Info.ProductName)
 			Return False
 		End Try
 	End Function

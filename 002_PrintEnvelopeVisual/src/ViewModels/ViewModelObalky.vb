@@ -30,15 +30,15 @@ Public Class ViewModelObalky
         _SeznamAddressGroup = CsGeneratorAddress.GetAddressGroupAll
 
         ' Settings must load before the logo check and before Last_Used_ID is read below.
-        _setting.Load(Application.StartupPath & "\envelopeCFG.xml")
+        _setting.Load(System.Windows.Forms.Application.StartupPath & "\envelopeCFG.xml")
 
         ' A missing logo file is replaced by a bundled placeholder: the Czech one under cs-CZ, the
         ' English one otherwise.
         If System.IO.File.Exists(_setting.PathLogoFile) = False Then
             If Thread.CurrentThread.CurrentCulture.Name = "cs-CZ" Then
-                _setting.PathLogoFile = Application.StartupPath & "\no_image_cz.jpg"
+                _setting.PathLogoFile = System.Windows.Forms.Application.StartupPath & "\no_image_cz.jpg"
             Else
-                _setting.PathLogoFile = Application.StartupPath & "\no_image_en.jpg"
+                _setting.PathLogoFile = System.Windows.Forms.Application.StartupPath & "\no_image_en.jpg"
             End If
         End If
 
@@ -414,7 +414,7 @@ Public Class ViewModelObalky
     ''' written.
     ''' </summary>
     Public Sub ExecuteSave()
-        _setting.Save(Application.StartupPath & "\envelopeCFG.xml")
+        _setting.Save(System.Windows.Forms.Application.StartupPath & "\envelopeCFG.xml")
         _SeznamEnvelopes.Update()
 
     End Sub
@@ -435,7 +435,7 @@ Public Class ViewModelObalky
     End Property
 
     Public Sub ExecuteClose()
-        _setting.Save(Application.StartupPath & "\envelopeCFG.xml")
+        _setting.Save(System.Windows.Forms.Application.StartupPath & "\envelopeCFG.xml")
         _SeznamEnvelopes.Update()
     End Sub
 
@@ -560,7 +560,7 @@ Public Class ViewModelObalky
             envDelete.Delete()
             envDelete.Update()
             ' Saved right away so the stored Last_Used_ID matches the surviving selection.
-            _setting.Save(Application.StartupPath & "\envelopeCFG.xml")
+            _setting.Save(System.Windows.Forms.Application.StartupPath & "\envelopeCFG.xml")
         End If
 
     End Sub
