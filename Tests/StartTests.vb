@@ -27,6 +27,7 @@ Public Class StartTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         mdlGlobal.oFbConnection.Close()
+        Registry.CurrentUser.DeleteSubKeyTree("Software\" & mdlGlobal.oApplication.AplikaceRegName, False)
         Environment.CurrentDirectory = savedDirectory
         Thread.CurrentThread.CurrentCulture = savedCulture
         Thread.CurrentThread.CurrentUICulture = savedUICulture
