@@ -1,0 +1,161 @@
+Imports System.Drawing.Printing
+Imports System.IO
+Imports System.Reflection
+Imports PrintEnvelopeVisual
+
+Public Class LabelsTests
+    Implements IDisposable
+
+    ' The label sheets' file and the window's settings live beside the program; every test starts without them.
+    Private Shared ReadOnly Soubory As String() = {"PagesLabelsInch.xml", "PagesLabels.xml", "labelsCFG.xml"}
+
+    Public Sub New()
+        Uklid()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Uklid()
+    End Sub
+
+    Private Shared Sub Uklid()
+        For Each Soubor In Soubory
+            File.Delete(Path.Combine(System.Windows.Forms.Application.StartupPath, Soubor))
+        Next
+    End Sub
+
+    ' Draws each page on a white bitmap of the paper's size, one pixel a hundredth of an inch.
+    Private Class SheetController
+        Inherits PrintController
+        Public Sheets As New List(Of Bitmap)
+        Public Overrides Function OnStartPage(document As PrintDocument, e As PrintPageEventArgs) As Graphics
+            Dim Sheet As New Bitmap(e.PageBounds.Width, e.PageBounds.Height)
+            Sheet.SetResolution(100, 100)
+            Sheets.Add(Sheet)
+            Dim g = Graphics.FromImage(Sheet)
+            g.Clear(Color.White)
+            Return g
+        End Function
+        Public Overrides Sub OnEndPage(document As PrintDocument, e As PrintPageEventArgs)
+            e.Graphics.Dispose()
+        End Sub
+    End Class
+
+    ' The bounds of the dark pixels in a rectangle, or Nothing (the edges of a stretched image are grey).
+    Private Shared Function Ink(Sheet As Bitmap, Area As Rectangle) As Rectangle?
+        Dim Left = Integer.MaxValue, Top = Integer.MaxValue, Right = -1, Bottom = -1
+        For y = Area.Top To Math.Min(Area.Bottom, Sheet.Height) - 1
+            For x = Area.Left To Math.Min(Area.Right, Sheet.Width) - 1
+                Dim c = Sheet.GetPixel(x, y)
+                If c.R < 128 OrElse c.G < 128 OrElse c.B < 128 Then
+                    Left = Math.Min(Left, x) : Top = Math.Min(Top, y)
+                    Right = Math.Max(Right, x) : Bottom = Math.Max(Bottom, y)
+                End If
+            Next
+        Next
+        If Right < 0 Then Return Nothing
+        Return Rectangle.FromLTRB(Left, Top, Right + 1, Bottom + 1)
+    End Function
+
+    Private Shared Sub Klik(Button As Button)
+        GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Button, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub SheetPrintsTheThreeMarkedCellsAtTheirOffsets()
+        Dim Obrazek = Path.Combine(Path.GetTempPath, "label" & Guid.NewGuid.ToString("N") & ".png")
+        Using b As New Bitmap(40, 20)
+            Using g = Graphics.FromImage(b)
+                g.Clear(Color.Black)
+            End Using
+            b.Save(Obrazek, Imaging.ImageFormat.Png)
+        End Using
+        Try
+            Using f As New frmLabels
+                ' The first start opens A4: two columns 400 apart, ten rows 100 apart, from 20, 20.
+                Assert.Equal("A4", f.SelectedPage.Page_ID)
+                Assert.Equal(20, f.LabelsSelection1.RowsCount * f.LabelsSelection1.ColumnsCount)
+                f.txtDefaultText.Text = "Sender Ltd" & vbCrLf & "Main Street 1"
+
+                Dim Adresa As New C_Address With {.ID_STATE = "", .NAME = "Jan", .SURNAME = "Novak", .STREET_NAME = "Long", .HOUSE_NUMBER = "7", .POSTAL_CODE = "11000", .LOCALITY = "Praha"}
+                f.LabelsSelection1.Bunka(1, 1).VlozData(New DataObject(Adresa))
+                f.LabelsSelection1.Bunka(2, 2).Selected = True
+                f.LabelsSelection1.Bunka(3, 1).VlozData(New DataObject(DataFormats.FileDrop, New String() {Obrazek}))
+                ' A click marks a cell and a second click unmarks it.
+                f.LabelsSelection1.Bunka(5, 2).Selected = True
+                f.LabelsSelection1.Bunka(5, 2).Selected = False
+
+                Assert.Same(Adresa, f.LabelsSelection1.PrvekKTisku(1, 1))
+                Assert.Equal(f.txtDefaultText.Text, f.LabelsSelection1.PrvekKTisku(2, 2))
+                Assert.Equal(f.txtDefaultText.Text, f.LabelsSelection1.PrvekKTisku(1, 2))
+                Assert.False(f.LabelsSelection1.TisknoutStitek(1, 2))
+
+                Dim Controller As New SheetController
+                f.NastavPapir()
+                f.report.PrintController = Controller
+                f.report.Print()
+
+                Dim Sheet = Assert.Single(Controller.Sheets)
+                Assert.Equal(New Size(830, 1170), Sheet.Size)
+                For Radek = 1 To 10
+                    For Sloupec = 1 To 2
+                        Dim Bunka As New Rectangle(20 + 400 * (Sloupec - 1), 20 + 100 * (Radek - 1), 400, 100)
+                        Dim Inkoust = Ink(Sheet, Bunka)
+                        If (Radek = 1 And Sloupec = 1) Or (Radek = 2 And Sloupec = 2) Then
+                            ' Text starts at the cell's corner.
+                            Assert.True(Inkoust.HasValue, $"text in {Radek},{Sloupec}")
+                            Assert.InRange(Inkoust.Value.Left - Bunka.Left, 0, 8)
+                            Assert.InRange(Inkoust.Value.Top - Bunka.Top, 0, 12)
+                        ElseIf Radek = 3 And Sloupec = 1 Then
+                            ' The 2:1 image fills the label's height, 100, and so is 200 wide.
+                            Assert.True(Inkoust.HasValue, "image in 3,1")
+                            Assert.InRange(Inkoust.Value.Left, 19, 21)
+                            Assert.InRange(Inkoust.Value.Top, 219, 221)
+                            Assert.InRange(Inkoust.Value.Width, 199, 201)
+                            Assert.InRange(Inkoust.Value.Height, 99, 101)
+                        Else
+                            Assert.False(Inkoust.HasValue, $"nothing in {Radek},{Sloupec}")
+                        End If
+                    Next
+                Next
+                ' Nothing above or left of the first label.
+                Assert.False(Ink(Sheet, New Rectangle(0, 0, 830, 20)).HasValue)
+                Assert.False(Ink(Sheet, New Rectangle(0, 0, 20, 1170)).HasValue)
+            End Using
+        Finally
+            File.Delete(Obrazek)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ChangedFormatIsSavedToTheFileAndReopened()
+        Using f As New frmLabels
+            f.cbPages.SelectedItem = f.SelectedPage.Parent("A5")
+            Assert.Equal(8, f.LabelsSelection1.RowsCount)
+            f.ulLeftCorner.Value_Inch_x_100 = 35
+            f.nudColumnsCount.Value = 3
+            ' Changing the counts lays out new cells.
+            Assert.Equal(3, f.LabelsSelection1.ColumnsCount)
+            Klik(f.btnSave)
+            f.txtDefaultText.Text = "Return address"
+            ' Closing a window that has its handle saves the settings.
+            Assert.NotEqual(IntPtr.Zero, f.Handle)
+            f.Close()
+        End Using
+
+        Dim A5 = New C_PageLabelsEng().GetPagesLabelsAll()("A5")
+        Assert.Equal(35, A5.LeftCornerDistanc)
+        Assert.Equal(3, A5.ColumnsCount)
+        Assert.Equal(20, A5.UpCornerDistanc)
+        Assert.Equal(8, A5.RowsCount)
+        Assert.Equal(20, New C_PageLabelsEng().GetPagesLabelsAll()("A4").LeftCornerDistanc)
+
+        ' The window opens again on the format and text it was closed with.
+        Using f As New frmLabels
+            Assert.Equal("A5", f.SelectedPage.Page_ID)
+            Assert.Equal(35, CInt(f.ulLeftCorner.Value_Inch_x_100))
+            Assert.Equal("Return address", f.txtDefaultText.Text)
+            Assert.Equal(3, f.LabelsSelection1.ColumnsCount)
+        End Using
+    End Sub
+
+End Class
