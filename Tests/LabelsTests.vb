@@ -60,6 +60,10 @@ Public Class LabelsTests
         GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Button, {EventArgs.Empty})
     End Sub
 
+    Private Shared Sub Klik(Bunka As Control)
+        Bunka.GetType().GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Bunka, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+    End Sub
+
     <Fact>
     Public Sub SheetPrintsTheThreeMarkedCellsAtTheirOffsets()
         Dim Obrazek = Path.Combine(Path.GetTempPath, "label" & Guid.NewGuid.ToString("N") & ".png")
@@ -78,11 +82,12 @@ Public Class LabelsTests
 
                 Dim Adresa As New C_Address With {.ID_STATE = "", .NAME = "Jan", .SURNAME = "Novak", .STREET_NAME = "Long", .HOUSE_NUMBER = "7", .POSTAL_CODE = "11000", .LOCALITY = "Praha"}
                 f.LabelsSelection1.Bunka(1, 1).VlozData(New DataObject(Adresa))
-                f.LabelsSelection1.Bunka(2, 2).Selected = True
+                Klik(f.LabelsSelection1.Bunka(2, 2))
                 f.LabelsSelection1.Bunka(3, 1).VlozData(New DataObject(DataFormats.FileDrop, New String() {Obrazek}))
                 ' A click marks a cell and a second click unmarks it.
-                f.LabelsSelection1.Bunka(5, 2).Selected = True
-                f.LabelsSelection1.Bunka(5, 2).Selected = False
+                Klik(f.LabelsSelection1.Bunka(5, 2))
+                Assert.True(f.LabelsSelection1.TisknoutStitek(5, 2))
+                Klik(f.LabelsSelection1.Bunka(5, 2))
 
                 Assert.Same(Adresa, f.LabelsSelection1.PrvekKTisku(1, 1))
                 Assert.Equal(f.txtDefaultText.Text, f.LabelsSelection1.PrvekKTisku(2, 2))
