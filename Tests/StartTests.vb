@@ -1,0 +1,118 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Threading
+Imports FirebirdSql.Data.FirebirdClient
+Imports Microsoft.Win32
+Imports PrintEnvelopeVisual
+
+' The program's start (mdlGlobal.Init) on a fresh copy of the built ENVELOPE.FDB in a temporary working folder.
+' Init works on shared state (the working folder, mdlGlobal's connection and settings, the thread culture), so the
+' tests that open the database share one collection and never run side by side.
+<Collection("Database")>
+Public Class StartTests
+    Implements IDisposable
+
+    Private ReadOnly savedDirectory As String = Environment.CurrentDirectory
+    Private ReadOnly savedCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
+    Private ReadOnly savedUICulture As CultureInfo = Thread.CurrentThread.CurrentUICulture
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "PrintEnvelopeStart" & Guid.NewGuid.ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(folder)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ENVELOPE.FDB"), Path.Combine(folder, "ENVELOPE.FDB"))
+        Environment.CurrentDirectory = folder
+        Registry.CurrentUser.CreateSubKey("SOFTWARE").Close()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mdlGlobal.oFbConnection.Close()
+        Registry.CurrentUser.DeleteSubKeyTree("Software\" & mdlGlobal.oApplication.AplikaceRegName, False)
+        Environment.CurrentDirectory = savedDirectory
+        Thread.CurrentThread.CurrentCulture = savedCulture
+        Thread.CurrentThread.CurrentUICulture = savedUICulture
+        Directory.Delete(folder, True)
+    End Sub
+
+    Private Shared Function Scalar(ByVal sql As String) As String
+        Using cmd As New FbCommand(sql, mdlGlobal.oFbConnection)
+            Return Trim(CStr(cmd.ExecuteScalar()))
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub FirstStartSeedsTheDatabaseAndSecondStartDoesNot()
+        mdlGlobal.Init()
+
+        Assert.Equal("Customers,Friends,Office", Scalar("select list(trim(""GroupName""), ',') from (select ""GroupName"" from ""AddressGroup"" order by 1)"))
+        Assert.Equal("Brown,Novák", Scalar("select list(trim(SURNAME), ',') from (select SURNAME from ""Address"" where GROUP_ID = '0003' order by 1)"))
+        Assert.Equal("ostra", Scalar("select STATUS from VERSION"))
+        Assert.Equal("4.0.1.0", Scalar("select APPVERSION from VERSION"))
+        Assert.Equal("en-US|inch|0", Scalar("select trim(LANG) || '|' || trim(UNIT) || '|' || DEFAULT_PRINT_COUNTRY from SETTING"))
+        Assert.Equal("en-US", mdlGlobal.oApplicationSettings.lang)
+        Assert.Equal(mdlGlobal.SystemUnits.Inch, mdlGlobal.UserUnit)
+        Assert.False(mdlGlobal.oApplication.Registered)
+
+        ' The program ends and starts again on the same database.
+        mdlGlobal.oFbConnection.Close()
+        mdlGlobal.Init()
+
+        Assert.Equal("3", Scalar("select count(*) from ""AddressGroup"""))
+        Assert.Equal("2", Scalar("select count(*) from ""Address"""))
+        Assert.Equal("1", Scalar("select count(*) from SETTING"))
+    End Sub
+
+    <Fact>
+    Public Sub SettingDialogOkWritesTheSettingRowThatLoadReadsBack()
+        mdlGlobal.Init()
+
+        Using frm As New frmSetting
+            frm.Show()
+            System.Windows.Forms.Application.DoEvents()
+            ' The dialog shows what the first start stored: en-US in inches, country printing off.
+            Assert.True(frm.rb_lang_en.Checked)
+            Assert.True(frm.rb_inch.Checked)
+            Assert.False(frm.chkDefaultPrintCountry.Checked)
+
+            frm.rb_lang_sk.Checked = True
+            frm.rb_mm.Checked = True
+            frm.chkDefaultPrintCountry.Focus()
+            frm.chkDefaultPrintCountry.Checked = True
+            frm.btnOK.Focus()
+            frm.btnOK.PerformClick()
+        End Using
+
+        Assert.Equal(mdlGlobal.SystemUnits.MM, mdlGlobal.UserUnit)
+        Assert.Equal("sk-SK", Thread.CurrentThread.CurrentCulture.Name)
+        Dim stored As New C_ApplicationSetting
+        stored.Load()
+        Assert.Equal("sk-SK", stored.lang)
+        Assert.Equal("mm", stored.unit)
+        Assert.True(stored.Default_print_country)
+    End Sub
+
+    ' Every country row of the built database prints through C_Address.Text with all its groups resolved, and the
+    ' seeded American sample comes out in that country's order.
+    <Fact>
+    Public Sub CountryFormatsPrintTheSeededAndFilledAddresses()
+        mdlGlobal.Init()
+
+        Dim sample = New C_AddressEng().GetAddressAll().First(Function(a) a.SURNAME = "Brown")
+        Assert.Equal(String.Join(vbCrLf, "Dear Sir", "John  Brown", "Sample Company", "3264a  Elizabeth", "Fresno  CA  93650", "UNITED STATES OF AMERICA"), sample.Text)
+
+        Dim states = New C_StateEng().GetStateAll()
+        Assert.Equal(111, states.Count)
+        For Each country As C_state In states
+            Dim filled As New C_Address
+            For Each key As String In filled.PolePrvku
+                filled(key) = "x" & key.ToLower
+            Next
+            filled.State = country
+            Dim text = filled.Text
+            Assert.False(text.IndexOfAny("<>[]".ToCharArray) >= 0, country.ID_STATE & ": " & text)
+            Assert.Contains("xlocality", text)
+            Assert.EndsWith(country.COUNTRY_NAME.ToUpper, text)
+        Next
+    End Sub
+
+End Class
