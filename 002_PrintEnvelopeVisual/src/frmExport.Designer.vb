@@ -161,7 +161,7 @@ Partial Class frmExport
         '
         'LOCATION
         '
-        Me.LOCATION.DataPropertyName = "LOCATION"
+        Me.LOCATION.DataPropertyName = "LOCALITY"
         Me.LOCATION.FillWeight = 120.0!
         resources.ApplyResources(Me.LOCATION, "LOCATION")
         Me.LOCATION.Name = "LOCATION"

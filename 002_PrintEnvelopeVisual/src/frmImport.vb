@@ -44,6 +44,43 @@ Public Class frmImport
         Return tmp
     End Function
 
+    ''' <summary>
+    ''' Reads the file in the code page chosen in cbCodePage, one row a line (empty lines are
+    ''' skipped). Each field becomes the column of its place in the line, named Field0, Field1 and
+    ''' so on, so a column's index is the number txtField_DragDrop writes. The table is kept as
+    ''' myTable1.
+    ''' </summary>
+    Private Function BuildDataTable(FileName As String, delimiter As String) As DataTable
+        Dim kodovani As System.Text.Encoding
+        Select Case cbCodePage.Text
+            Case "ISO-8859-2"
+                kodovani = System.Text.Encoding.GetEncoding("iso-8859-2")
+            Case "Windows-1250"
+                kodovani = System.Text.Encoding.GetEncoding("Windows-1250")
+            Case Else
+                kodovani = System.Text.Encoding.UTF8
+        End Select
+
+        Dim myTable As New DataTable("Adresar1")
+        Using sr As New System.IO.StreamReader(FileName, kodovani)
+            Do While sr.Peek() > -1
+                Dim radek As String = sr.ReadLine()
+                If radek.Length = 0 Then Continue Do
+                Dim pole As String() = Split(radek, delimiter)
+                Do While myTable.Columns.Count < pole.Length
+                    myTable.Columns.Add("Field" & myTable.Columns.Count.ToString)
+                Loop
+                Dim row As DataRow = myTable.NewRow
+                For i As Integer = 0 To pole.Length - 1
+                    row(i) = OdstranKrajniUvozovky(pole(i))
+                Next
+                myTable.Rows.Add(row)
+            Loop
+        End Using
+        myTable1 = myTable
+        Return myTable
+    End Function
+
     Private Sub CheckData()
         Dim ok As Boolean
         ok = True
