@@ -22,6 +22,7 @@ Partial Class frmLabels
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.AddreesEdit1 = New PrintEnvelopeVisual.addreesEdit()
         Me.gbPage = New System.Windows.Forms.GroupBox()
         Me.lblPage = New System.Windows.Forms.Label()
         Me.cbPages = New System.Windows.Forms.ComboBox()
@@ -58,6 +59,13 @@ Partial Class frmLabels
         Me.gbText.SuspendLayout()
         Me.SuspendLayout()
         '
+        'AddreesEdit1
+        '
+        Me.AddreesEdit1.Location = New System.Drawing.Point(12, 12)
+        Me.AddreesEdit1.Name = "AddreesEdit1"
+        Me.AddreesEdit1.Size = New System.Drawing.Size(330, 620)
+        Me.AddreesEdit1.TabIndex = 0
+        '
         'gbPage
         '
         Me.gbPage.Controls.Add(Me.lblPage)
@@ -85,7 +93,7 @@ Partial Class frmLabels
         Me.gbPage.Location = New System.Drawing.Point(354, 12)
         Me.gbPage.Name = "gbPage"
         Me.gbPage.Size = New System.Drawing.Size(270, 400)
-        Me.gbPage.TabIndex = 0
+        Me.gbPage.TabIndex = 1
         Me.gbPage.Text = "Label sheet"
         '
         'lblPage
@@ -93,7 +101,7 @@ Partial Class frmLabels
         Me.lblPage.Location = New System.Drawing.Point(10, 26)
         Me.lblPage.Name = "lblPage"
         Me.lblPage.Size = New System.Drawing.Size(110, 20)
-        Me.lblPage.TabIndex = 1
+        Me.lblPage.TabIndex = 2
         Me.lblPage.Text = "Format"
         '
         'cbPages
@@ -103,14 +111,14 @@ Partial Class frmLabels
         Me.cbPages.Location = New System.Drawing.Point(130, 22)
         Me.cbPages.Name = "cbPages"
         Me.cbPages.Size = New System.Drawing.Size(126, 21)
-        Me.cbPages.TabIndex = 2
+        Me.cbPages.TabIndex = 3
         '
         'lblPageWidth
         '
         Me.lblPageWidth.Location = New System.Drawing.Point(10, 58)
         Me.lblPageWidth.Name = "lblPageWidth"
         Me.lblPageWidth.Size = New System.Drawing.Size(115, 20)
-        Me.lblPageWidth.TabIndex = 3
+        Me.lblPageWidth.TabIndex = 4
         Me.lblPageWidth.Text = "Page width"
         '
         'ulPageWidth
@@ -118,14 +126,14 @@ Partial Class frmLabels
         Me.ulPageWidth.Location = New System.Drawing.Point(130, 56)
         Me.ulPageWidth.Name = "ulPageWidth"
         Me.ulPageWidth.Size = New System.Drawing.Size(114, 24)
-        Me.ulPageWidth.TabIndex = 4
+        Me.ulPageWidth.TabIndex = 5
         '
         'lblPageHeight
         '
         Me.lblPageHeight.Location = New System.Drawing.Point(10, 88)
         Me.lblPageHeight.Name = "lblPageHeight"
         Me.lblPageHeight.Size = New System.Drawing.Size(115, 20)
-        Me.lblPageHeight.TabIndex = 5
+        Me.lblPageHeight.TabIndex = 6
         Me.lblPageHeight.Text = "Page height"
         '
         'ulPageHeight
@@ -133,14 +141,14 @@ Partial Class frmLabels
         Me.ulPageHeight.Location = New System.Drawing.Point(130, 86)
         Me.ulPageHeight.Name = "ulPageHeight"
         Me.ulPageHeight.Size = New System.Drawing.Size(114, 24)
-        Me.ulPageHeight.TabIndex = 6
+        Me.ulPageHeight.TabIndex = 7
         '
         'lblLeftCorner
         '
         Me.lblLeftCorner.Location = New System.Drawing.Point(10, 118)
         Me.lblLeftCorner.Name = "lblLeftCorner"
         Me.lblLeftCorner.Size = New System.Drawing.Size(115, 20)
-        Me.lblLeftCorner.TabIndex = 7
+        Me.lblLeftCorner.TabIndex = 8
         Me.lblLeftCorner.Text = "Left offset"
         '
         'ulLeftCorner
@@ -148,14 +156,14 @@ Partial Class frmLabels
         Me.ulLeftCorner.Location = New System.Drawing.Point(130, 116)
         Me.ulLeftCorner.Name = "ulLeftCorner"
         Me.ulLeftCorner.Size = New System.Drawing.Size(114, 24)
-        Me.ulLeftCorner.TabIndex = 8
+        Me.ulLeftCorner.TabIndex = 9
         '
         'lblUpCorner
         '
         Me.lblUpCorner.Location = New System.Drawing.Point(10, 148)
         Me.lblUpCorner.Name = "lblUpCorner"
         Me.lblUpCorner.Size = New System.Drawing.Size(115, 20)
-        Me.lblUpCorner.TabIndex = 9
+        Me.lblUpCorner.TabIndex = 10
         Me.lblUpCorner.Text = "Top offset"
         '
         'ulUpCorner
@@ -163,14 +171,14 @@ Partial Class frmLabels
         Me.ulUpCorner.Location = New System.Drawing.Point(130, 146)
         Me.ulUpCorner.Name = "ulUpCorner"
         Me.ulUpCorner.Size = New System.Drawing.Size(114, 24)
-        Me.ulUpCorner.TabIndex = 10
+        Me.ulUpCorner.TabIndex = 11
         '
         'lblColumnsDistanc
         '
         Me.lblColumnsDistanc.Location = New System.Drawing.Point(10, 178)
         Me.lblColumnsDistanc.Name = "lblColumnsDistanc"
         Me.lblColumnsDistanc.Size = New System.Drawing.Size(115, 20)
-        Me.lblColumnsDistanc.TabIndex = 11
+        Me.lblColumnsDistanc.TabIndex = 12
         Me.lblColumnsDistanc.Text = "Column distance"
         '
         'ulColumnsDistanc
@@ -178,14 +186,14 @@ Partial Class frmLabels
         Me.ulColumnsDistanc.Location = New System.Drawing.Point(130, 176)
         Me.ulColumnsDistanc.Name = "ulColumnsDistanc"
         Me.ulColumnsDistanc.Size = New System.Drawing.Size(114, 24)
-        Me.ulColumnsDistanc.TabIndex = 12
+        Me.ulColumnsDistanc.TabIndex = 13
         '
         'lblRowsDistanc
         '
         Me.lblRowsDistanc.Location = New System.Drawing.Point(10, 208)
         Me.lblRowsDistanc.Name = "lblRowsDistanc"
         Me.lblRowsDistanc.Size = New System.Drawing.Size(115, 20)
-        Me.lblRowsDistanc.TabIndex = 13
+        Me.lblRowsDistanc.TabIndex = 14
         Me.lblRowsDistanc.Text = "Row distance"
         '
         'ulRowsDistanc
@@ -193,14 +201,14 @@ Partial Class frmLabels
         Me.ulRowsDistanc.Location = New System.Drawing.Point(130, 206)
         Me.ulRowsDistanc.Name = "ulRowsDistanc"
         Me.ulRowsDistanc.Size = New System.Drawing.Size(114, 24)
-        Me.ulRowsDistanc.TabIndex = 14
+        Me.ulRowsDistanc.TabIndex = 15
         '
         'lblColumnsCount
         '
         Me.lblColumnsCount.Location = New System.Drawing.Point(10, 238)
         Me.lblColumnsCount.Name = "lblColumnsCount"
         Me.lblColumnsCount.Size = New System.Drawing.Size(115, 20)
-        Me.lblColumnsCount.TabIndex = 15
+        Me.lblColumnsCount.TabIndex = 16
         Me.lblColumnsCount.Text = "Columns"
         '
         'nudColumnsCount
@@ -210,14 +218,14 @@ Partial Class frmLabels
         Me.nudColumnsCount.Location = New System.Drawing.Point(130, 236)
         Me.nudColumnsCount.Name = "nudColumnsCount"
         Me.nudColumnsCount.Size = New System.Drawing.Size(60, 20)
-        Me.nudColumnsCount.TabIndex = 16
+        Me.nudColumnsCount.TabIndex = 17
         '
         'lblRowsCount
         '
         Me.lblRowsCount.Location = New System.Drawing.Point(10, 268)
         Me.lblRowsCount.Name = "lblRowsCount"
         Me.lblRowsCount.Size = New System.Drawing.Size(115, 20)
-        Me.lblRowsCount.TabIndex = 17
+        Me.lblRowsCount.TabIndex = 18
         Me.lblRowsCount.Text = "Rows"
         '
         'nudRowsCount
@@ -227,14 +235,14 @@ Partial Class frmLabels
         Me.nudRowsCount.Location = New System.Drawing.Point(130, 266)
         Me.nudRowsCount.Name = "nudRowsCount"
         Me.nudRowsCount.Size = New System.Drawing.Size(60, 20)
-        Me.nudRowsCount.TabIndex = 18
+        Me.nudRowsCount.TabIndex = 19
         '
         'lblFont
         '
         Me.lblFont.Location = New System.Drawing.Point(10, 298)
         Me.lblFont.Name = "lblFont"
         Me.lblFont.Size = New System.Drawing.Size(115, 20)
-        Me.lblFont.TabIndex = 19
+        Me.lblFont.TabIndex = 20
         Me.lblFont.Text = "Font"
         '
         'btnFont
@@ -242,7 +250,7 @@ Partial Class frmLabels
         Me.btnFont.Location = New System.Drawing.Point(130, 294)
         Me.btnFont.Name = "btnFont"
         Me.btnFont.Size = New System.Drawing.Size(126, 26)
-        Me.btnFont.TabIndex = 20
+        Me.btnFont.TabIndex = 21
         Me.btnFont.Text = "Font..."
         '
         'lblFontName
@@ -250,7 +258,7 @@ Partial Class frmLabels
         Me.lblFontName.Location = New System.Drawing.Point(10, 324)
         Me.lblFontName.Name = "lblFontName"
         Me.lblFontName.Size = New System.Drawing.Size(246, 20)
-        Me.lblFontName.TabIndex = 21
+        Me.lblFontName.TabIndex = 22
         Me.lblFontName.Text = ""
         '
         'btnSave
@@ -258,7 +266,7 @@ Partial Class frmLabels
         Me.btnSave.Location = New System.Drawing.Point(130, 354)
         Me.btnSave.Name = "btnSave"
         Me.btnSave.Size = New System.Drawing.Size(126, 26)
-        Me.btnSave.TabIndex = 22
+        Me.btnSave.TabIndex = 23
         Me.btnSave.Text = "Save format"
         '
         'gbText
@@ -267,7 +275,7 @@ Partial Class frmLabels
         Me.gbText.Location = New System.Drawing.Point(354, 424)
         Me.gbText.Name = "gbText"
         Me.gbText.Size = New System.Drawing.Size(270, 208)
-        Me.gbText.TabIndex = 23
+        Me.gbText.TabIndex = 24
         Me.gbText.Text = "Default text"
         '
         'txtDefaultText
@@ -276,7 +284,7 @@ Partial Class frmLabels
         Me.txtDefaultText.Location = New System.Drawing.Point(10, 20)
         Me.txtDefaultText.Name = "txtDefaultText"
         Me.txtDefaultText.Size = New System.Drawing.Size(250, 178)
-        Me.txtDefaultText.TabIndex = 24
+        Me.txtDefaultText.TabIndex = 25
         '
         'LabelsSelection1
         '
@@ -284,14 +292,14 @@ Partial Class frmLabels
         Me.LabelsSelection1.Location = New System.Drawing.Point(636, 12)
         Me.LabelsSelection1.Name = "LabelsSelection1"
         Me.LabelsSelection1.Size = New System.Drawing.Size(412, 620)
-        Me.LabelsSelection1.TabIndex = 25
+        Me.LabelsSelection1.TabIndex = 26
         '
         'lblHint
         '
         Me.lblHint.Location = New System.Drawing.Point(12, 642)
         Me.lblHint.Name = "lblHint"
         Me.lblHint.Size = New System.Drawing.Size(760, 30)
-        Me.lblHint.TabIndex = 26
+        Me.lblHint.TabIndex = 27
         Me.lblHint.Text = "Click a label to print it or not. Drag an address from the address book, or an image file, onto a label."
         '
         'btnPrint
@@ -299,7 +307,7 @@ Partial Class frmLabels
         Me.btnPrint.Location = New System.Drawing.Point(852, 644)
         Me.btnPrint.Name = "btnPrint"
         Me.btnPrint.Size = New System.Drawing.Size(94, 26)
-        Me.btnPrint.TabIndex = 27
+        Me.btnPrint.TabIndex = 28
         Me.btnPrint.Text = "Print..."
         '
         'btnClose
@@ -307,7 +315,7 @@ Partial Class frmLabels
         Me.btnClose.Location = New System.Drawing.Point(954, 644)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(94, 26)
-        Me.btnClose.TabIndex = 28
+        Me.btnClose.TabIndex = 29
         Me.btnClose.Text = "Close"
         '
         'frmLabels
@@ -321,6 +329,7 @@ Partial Class frmLabels
         Me.Controls.Add(Me.LabelsSelection1)
         Me.Controls.Add(Me.gbText)
         Me.Controls.Add(Me.gbPage)
+        Me.Controls.Add(Me.AddreesEdit1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.Name = "frmLabels"
@@ -334,6 +343,7 @@ Partial Class frmLabels
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents AddreesEdit1 As PrintEnvelopeVisual.addreesEdit
     Friend WithEvents gbPage As System.Windows.Forms.GroupBox
     Friend WithEvents lblPage As System.Windows.Forms.Label
     Friend WithEvents cbPages As System.Windows.Forms.ComboBox

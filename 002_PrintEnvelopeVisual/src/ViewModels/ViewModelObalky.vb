@@ -43,7 +43,7 @@ Public Class ViewModelObalky
         End If
 
         ' Reopens the template saved as last used, which needs a non-empty envelope list.
-        _selectedEnvelope = _SeznamEnvelopes.Item(_setting.Last_Used_ID)
+        _selectedEnvelope = _SeznamEnvelopes.ItemName(_setting.Last_Used_ID)
 
 
     End Sub
