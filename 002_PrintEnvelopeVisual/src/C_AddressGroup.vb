@@ -103,7 +103,7 @@ Public Class C_AddressGroup
         Dim DB As New DBAddressGroup
         If Me.Dirty Then
             If Me.IsNew Then
-                Me.AddressGroup_ID = DB.Insert(GroupName)
+                Me.AddressGroup_ID = DB.Insert(GroupName).ToString.PadLeft(4, "0"c)
                 Me.IsNew = False
             End If
 

@@ -95,9 +95,11 @@ Public Class addreesEdit
                 oA.Update()
             End While
             oAddressGroup.Delete()
+            oAddressGroup.Update()
             TreeView1.SelectedNode.Remove()
         Else
             oAddressGroup.Delete()
+            oAddressGroup.Update()
             TreeView1.SelectedNode.Remove()
         End If
 

@@ -54,7 +54,7 @@ Partial Class frmAddressSearch
         Me.DataGridView1.MultiSelect = False
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.ReadOnly = True
-        Me.DataGridView1.RowTemplate.Height = 15
+        Me.DataGridView1.RowTemplate.Height = 18
         Me.DataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         '
         'gbAddressList
