@@ -137,7 +137,7 @@ Public Class frmImport
         ds1.Tables.Add(myTable)
         DataGridView1.DataSource = myTable
         Dim pocet As Integer = DataGridView1.RowCount - 1
-        System.Windows.MessageBox.Show(pocet & " rows were loaded into the datagrid!", "www.vendor.example", System.Windows.MessageBoxButton.OK, System.Windows.MessageBoxImage.Asterisk)
+        MessageBox.Show(pocet & " rows were loaded into the datagrid!", "www.vendor.example", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         CheckData()
     End Sub
 
