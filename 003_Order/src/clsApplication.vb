@@ -208,7 +208,12 @@ Public Class clsApplication
             If ofd.CheckFileExists Then
                 Dim rk = Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
                 Dim objReader As New System.IO.StreamReader(ofd.FileName)
-                Dim data As String = mdlCrypt.Decrypt(objReader.ReadToEnd())
+                Dim data As String = ""
+                ' A file that does not decrypt is no licence: it is refused below with it_not_reg_file.
+                Try
+                    data = mdlCrypt.Decrypt(objReader.ReadToEnd())
+                Catch ex As Exception
+                End Try
                 Dim lines() = data.Split(Chr(13))
                 Dim regCode As Boolean = False
                 Dim appRegName As Boolean = False
