@@ -2,6 +2,9 @@ Imports Microsoft.Win32
 Imports System.Globalization
 Imports System.Threading
 
+' The tests share the process's forms, registry, web proxy and working folder: one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class OrderTests
 
     ' The application as PrintEnvelopeVisual's mdlGlobal.Init sets it up, under a name no earlier run has used.
