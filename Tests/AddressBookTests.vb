@@ -1,52 +1,27 @@
-Imports System.Globalization
 Imports System.IO
 Imports System.Reflection
 Imports System.Text
-Imports System.Threading
-Imports FirebirdSql.Data.FirebirdClient
-Imports Microsoft.Win32
 Imports PrintEnvelopeVisual
 
 ' The address book (addreesEdit and its dialogs) on a fresh copy of the built ENVELOPE.FDB in a temporary working
 ' folder, after the program's start (mdlGlobal.Init) has seeded it: groups Office 0001, Friends 0002 and Customers 0003,
 ' which holds Brown (USA) and Novák (CZE). The dialogs are shown modeless and driven through their handlers; what
 ' addreesEdit does after a dialog's OK follows it here step by step.
-<Collection("Database")>
 Public Class AddressBookTests
-    Implements IDisposable
+    Inherits FreshDatabase
 
-    Private ReadOnly savedDirectory As String = Environment.CurrentDirectory
-    Private ReadOnly savedCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
-    Private ReadOnly savedUICulture As CultureInfo = Thread.CurrentThread.CurrentUICulture
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "PrintEnvelopeBook" & Guid.NewGuid.ToString("N"))
     Private ReadOnly hosts As New List(Of Form)
 
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ENVELOPE.FDB"), Path.Combine(folder, "ENVELOPE.FDB"))
-        Environment.CurrentDirectory = folder
-        Registry.CurrentUser.CreateSubKey("SOFTWARE").Close()
-        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
         mdlGlobal.Init()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         For Each host As Form In hosts
             host.Dispose()
         Next
-        mdlGlobal.oFbConnection.Close()
-        Registry.CurrentUser.DeleteSubKeyTree("Software\" & mdlGlobal.oApplication.AplikaceRegName, False)
-        Environment.CurrentDirectory = savedDirectory
-        Thread.CurrentThread.CurrentCulture = savedCulture
-        Thread.CurrentThread.CurrentUICulture = savedUICulture
-        Directory.Delete(folder, True)
+        MyBase.Dispose()
     End Sub
-
-    Private Shared Function Scalar(ByVal sql As String) As String
-        Using cmd As New FbCommand(sql, mdlGlobal.oFbConnection)
-            Return Trim(CStr(cmd.ExecuteScalar()))
-        End Using
-    End Function
 
     ' The address book control as frmObalky and frmAddressMove hold it, shown so that it loads its tree.
     Private Function ShowBook() As addreesEdit

@@ -9,35 +9,6 @@ Public Class EnvelopeTests
 
     Private Shared ReadOnly StoreFile As String = Path.Combine(System.Windows.Forms.Application.StartupPath, "Envelopes.xml")
 
-    ' Draws each page on a bitmap at 100 dpi, so one pixel is one hundredth of an inch, the unit of
-    ' the templates' positions.
-    Private Class PageRecorder
-        Inherits PrintController
-        Public Pages As New List(Of Bitmap)
-        Public Overrides Function OnStartPage(document As PrintDocument, e As PrintPageEventArgs) As Graphics
-            Dim page As New Bitmap(e.PageBounds.Width, e.PageBounds.Height)
-            page.SetResolution(100, 100)
-            Pages.Add(page)
-            Dim g = Graphics.FromImage(page)
-            g.Clear(Color.White)
-            Return g
-        End Function
-    End Class
-
-    ' The box holding every dark pixel of the area, or an empty one when the area is blank.
-    Private Shared Function Ink(page As Bitmap, area As Rectangle) As Rectangle
-        Dim found = Rectangle.Empty
-        For y = area.Top To Math.Min(area.Bottom, page.Height) - 1
-            For x = area.Left To Math.Min(area.Right, page.Width) - 1
-                If page.GetPixel(x, y).GetBrightness < 0.5 Then
-                    Dim dot As New Rectangle(x, y, 1, 1)
-                    found = If(found.IsEmpty, dot, Rectangle.Union(found, dot))
-                End If
-            Next
-        Next
-        Return found
-    End Function
-
     Private Shared Function NewAddress(name As String, surname As String) As C_Address
         ' An empty ID_STATE gives the layout without a country, so no database is read.
         Dim a As New C_Address With {.ID_STATE = ""}
@@ -172,14 +143,14 @@ Public Class EnvelopeTests
             For Each page In pages
                 Assert.Equal(New Size(866, 433), page.Size)
                 ' The sender starts at its margins, above the logo; the recipient at its own.
-                Dim sender = Ink(page, New Rectangle(0, 0, dl.Receiver_Left, dl.ImageLogoTop))
+                Dim sender = PageRecorder.Ink(page, New Rectangle(0, 0, dl.Receiver_Left, dl.ImageLogoTop))
                 Assert.InRange(sender.Left, dl.Sender_Left, dl.Sender_Left + 5)
                 Assert.InRange(sender.Top, dl.Sender_Top, dl.Sender_Top + 8)
-                Dim recipient = Ink(page, New Rectangle(dl.Receiver_Left - 30, dl.Receiver_Top - 30, 866, 433))
+                Dim recipient = PageRecorder.Ink(page, New Rectangle(dl.Receiver_Left - 30, dl.Receiver_Top - 30, 866, 433))
                 Assert.InRange(recipient.Left, dl.Receiver_Left, dl.Receiver_Left + 5)
                 Assert.InRange(recipient.Top, dl.Receiver_Top, dl.Receiver_Top + 8)
                 widths.Add(recipient.Width)
-                Assert.Equal(logoArea, Ink(page, Rectangle.Inflate(logoArea, 5, 5)))
+                Assert.Equal(logoArea, PageRecorder.Ink(page, Rectangle.Inflate(logoArea, 5, 5)))
             Next
             ' Each page carries the next address: the long name is the widest, the short one the narrowest.
             Assert.True(widths(1) > widths(0) AndAlso widths(0) > widths(2), String.Join(",", widths))
@@ -187,8 +158,8 @@ Public Class EnvelopeTests
             ' An unregistered copy's real print leaves the logo out.
             Dim lite = PrintEnvelope(dl, group, logo, New Order.clsApplication)
             Assert.Equal(3, lite.Count)
-            Assert.True(Ink(lite(0), Rectangle.Inflate(logoArea, 5, 5)).IsEmpty)
-            Assert.False(Ink(lite(0), New Rectangle(0, 0, dl.Receiver_Left, dl.ImageLogoTop)).IsEmpty)
+            Assert.True(PageRecorder.Ink(lite(0), Rectangle.Inflate(logoArea, 5, 5)).IsEmpty)
+            Assert.False(PageRecorder.Ink(lite(0), New Rectangle(0, 0, dl.Receiver_Left, dl.ImageLogoTop)).IsEmpty)
         Finally
             File.Delete(StoreFile)
             File.Delete(logo)

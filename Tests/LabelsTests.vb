@@ -23,39 +23,6 @@ Public Class LabelsTests
         Next
     End Sub
 
-    ' Draws each page on a white bitmap of the paper's size, one pixel a hundredth of an inch.
-    Private Class SheetController
-        Inherits PrintController
-        Public Sheets As New List(Of Bitmap)
-        Public Overrides Function OnStartPage(document As PrintDocument, e As PrintPageEventArgs) As Graphics
-            Dim Sheet As New Bitmap(e.PageBounds.Width, e.PageBounds.Height)
-            Sheet.SetResolution(100, 100)
-            Sheets.Add(Sheet)
-            Dim g = Graphics.FromImage(Sheet)
-            g.Clear(Color.White)
-            Return g
-        End Function
-        Public Overrides Sub OnEndPage(document As PrintDocument, e As PrintPageEventArgs)
-            e.Graphics.Dispose()
-        End Sub
-    End Class
-
-    ' The bounds of the dark pixels in a rectangle, or Nothing (the edges of a stretched image are grey).
-    Private Shared Function Ink(Sheet As Bitmap, Area As Rectangle) As Rectangle?
-        Dim Left = Integer.MaxValue, Top = Integer.MaxValue, Right = -1, Bottom = -1
-        For y = Area.Top To Math.Min(Area.Bottom, Sheet.Height) - 1
-            For x = Area.Left To Math.Min(Area.Right, Sheet.Width) - 1
-                Dim c = Sheet.GetPixel(x, y)
-                If c.R < 128 OrElse c.G < 128 OrElse c.B < 128 Then
-                    Left = Math.Min(Left, x) : Top = Math.Min(Top, y)
-                    Right = Math.Max(Right, x) : Bottom = Math.Max(Bottom, y)
-                End If
-            Next
-        Next
-        If Right < 0 Then Return Nothing
-        Return Rectangle.FromLTRB(Left, Top, Right + 1, Bottom + 1)
-    End Function
-
     Private Shared Sub Klik(Button As Button)
         GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Button, {EventArgs.Empty})
     End Sub
@@ -94,37 +61,37 @@ Public Class LabelsTests
                 Assert.Equal(f.txtDefaultText.Text, f.LabelsSelection1.PrvekKTisku(1, 2))
                 Assert.False(f.LabelsSelection1.TisknoutStitek(1, 2))
 
-                Dim Controller As New SheetController
+                Dim Controller As New PageRecorder
                 f.NastavPapir()
                 f.report.PrintController = Controller
                 f.report.Print()
 
-                Dim Sheet = Assert.Single(Controller.Sheets)
+                Dim Sheet = Assert.Single(Controller.Pages)
                 Assert.Equal(New Size(830, 1170), Sheet.Size)
                 For Radek = 1 To 10
                     For Sloupec = 1 To 2
                         Dim Bunka As New Rectangle(20 + 400 * (Sloupec - 1), 20 + 100 * (Radek - 1), 400, 100)
-                        Dim Inkoust = Ink(Sheet, Bunka)
+                        Dim Inkoust = PageRecorder.Ink(Sheet, Bunka)
                         If (Radek = 1 And Sloupec = 1) Or (Radek = 2 And Sloupec = 2) Then
                             ' Text starts at the cell's corner.
-                            Assert.True(Inkoust.HasValue, $"text in {Radek},{Sloupec}")
-                            Assert.InRange(Inkoust.Value.Left - Bunka.Left, 0, 8)
-                            Assert.InRange(Inkoust.Value.Top - Bunka.Top, 0, 12)
+                            Assert.False(Inkoust.IsEmpty, $"text in {Radek},{Sloupec}")
+                            Assert.InRange(Inkoust.Left - Bunka.Left, 0, 8)
+                            Assert.InRange(Inkoust.Top - Bunka.Top, 0, 12)
                         ElseIf Radek = 3 And Sloupec = 1 Then
                             ' The 2:1 image fills the label's height, 100, and so is 200 wide.
-                            Assert.True(Inkoust.HasValue, "image in 3,1")
-                            Assert.InRange(Inkoust.Value.Left, 19, 21)
-                            Assert.InRange(Inkoust.Value.Top, 219, 221)
-                            Assert.InRange(Inkoust.Value.Width, 199, 201)
-                            Assert.InRange(Inkoust.Value.Height, 99, 101)
+                            Assert.False(Inkoust.IsEmpty, "image in 3,1")
+                            Assert.InRange(Inkoust.Left, 19, 21)
+                            Assert.InRange(Inkoust.Top, 219, 221)
+                            Assert.InRange(Inkoust.Width, 199, 201)
+                            Assert.InRange(Inkoust.Height, 99, 101)
                         Else
-                            Assert.False(Inkoust.HasValue, $"nothing in {Radek},{Sloupec}")
+                            Assert.True(Inkoust.IsEmpty, $"nothing in {Radek},{Sloupec}")
                         End If
                     Next
                 Next
                 ' Nothing above or left of the first label.
-                Assert.False(Ink(Sheet, New Rectangle(0, 0, 830, 20)).HasValue)
-                Assert.False(Ink(Sheet, New Rectangle(0, 0, 20, 1170)).HasValue)
+                Assert.True(PageRecorder.Ink(Sheet, New Rectangle(0, 0, 830, 20)).IsEmpty)
+                Assert.True(PageRecorder.Ink(Sheet, New Rectangle(0, 0, 20, 1170)).IsEmpty)
             End Using
         Finally
             File.Delete(Obrazek)

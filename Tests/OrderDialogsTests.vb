@@ -7,7 +7,6 @@ Imports Microsoft.Win32
 
 ' Order's dialogs against the vendor stand-in (stubs/VendorServer), started in-process on a free port; the
 ' code's fixed URLs reach it through WebRequest.DefaultWebProxy, as http_proxy does for the program.
-<Collection("Order dialogs")>
 Public Class OrderDialogsTests
 
     ' Answers the modal windows the code opens (message boxes, the update dialog, the file dialog), so no

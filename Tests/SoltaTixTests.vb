@@ -158,7 +158,7 @@ Public Class SoltaTixTests
     <Fact>
     Public Sub EnvelopePrintedThroughThePrinterDialogLandsAsPdf()
         Dim doc = PdfDocument(New PaperSize("Envelope C5", 637, 901))
-        Dim mark = "SoltaTix " & Guid.NewGuid.ToString("N").Substring(0, 12)
+        Dim mark = "SoltaTix " & Date.Now.Ticks.ToString ' digits: pdftotext would give "ff" back as a ligature
         AddHandler doc.PrintPage, Sub(sender, e) e.Graphics.DrawString(mark, New Font("Arial", 10), Brushes.Black, 50, 50)
         Using dialog As New frmMyPrinterDialog With {.printDoc = doc}
             dialog.Show()

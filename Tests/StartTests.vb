@@ -1,44 +1,9 @@
-Imports System.Globalization
-Imports System.IO
 Imports System.Threading
-Imports FirebirdSql.Data.FirebirdClient
-Imports Microsoft.Win32
 Imports PrintEnvelopeVisual
 
-' The program's start (mdlGlobal.Init) on a fresh copy of the built ENVELOPE.FDB in a temporary working folder.
-' Init works on shared state (the working folder, mdlGlobal's connection and settings, the thread culture), so the
-' tests that open the database share one collection and never run side by side.
-<Collection("Database")>
+' The program's start (mdlGlobal.Init) on a fresh copy of the built ENVELOPE.FDB.
 Public Class StartTests
-    Implements IDisposable
-
-    Private ReadOnly savedDirectory As String = Environment.CurrentDirectory
-    Private ReadOnly savedCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
-    Private ReadOnly savedUICulture As CultureInfo = Thread.CurrentThread.CurrentUICulture
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "PrintEnvelopeStart" & Guid.NewGuid.ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(folder)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ENVELOPE.FDB"), Path.Combine(folder, "ENVELOPE.FDB"))
-        Environment.CurrentDirectory = folder
-        Registry.CurrentUser.CreateSubKey("SOFTWARE").Close()
-        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        mdlGlobal.oFbConnection.Close()
-        Registry.CurrentUser.DeleteSubKeyTree("Software\" & mdlGlobal.oApplication.AplikaceRegName, False)
-        Environment.CurrentDirectory = savedDirectory
-        Thread.CurrentThread.CurrentCulture = savedCulture
-        Thread.CurrentThread.CurrentUICulture = savedUICulture
-        Directory.Delete(folder, True)
-    End Sub
-
-    Private Shared Function Scalar(ByVal sql As String) As String
-        Using cmd As New FbCommand(sql, mdlGlobal.oFbConnection)
-            Return Trim(CStr(cmd.ExecuteScalar()))
-        End Using
-    End Function
+    Inherits FreshDatabase
 
     <Fact>
     Public Sub FirstStartSeedsTheDatabaseAndSecondStartDoesNot()
