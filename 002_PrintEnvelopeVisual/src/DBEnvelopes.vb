@@ -87,8 +87,8 @@ Public Class DBEnvelopes
         thisRow("Receiver_Left") = Receiver_Left
         thisRow("Receiver_Top") = Receiver_Top
         thisRow("Rotate") = Rotate
-        thisRow("Sender_Font") = SerializeFontObject(Sender_Font)
-        thisRow("Receiver_Font") = SerializeFontObject(Receiver_Font)
+        thisRow("Sender_Font") = DBPagesLabel.SerializeFontObject(Sender_Font)
+        thisRow("Receiver_Font") = DBPagesLabel.SerializeFontObject(Receiver_Font)
         thisRow("PrintImage") = PrintImage
         thisRow("ImageLogoTop") = ImageLogoTop
         thisRow("ImageLogoLeft") = ImageLogoLeft
@@ -131,20 +131,5 @@ Public Class DBEnvelopes
         ' As in DBPagesLabel: the schema stays, the rows go, so the first ReadXml does not double them.
         oDataSet.Clear()
     End Sub
-
-    Private Function SerializeFontObject(ByVal fnt As Font) As String
-        Dim strSerializedFont As String
-        Dim binSerializer As New BinaryFormatter()
-        Dim mStream As New MemoryStream()
-        Try
-            binSerializer.Serialize(DirectCast(mStream, Stream), fnt)
-            strSerializedFont = Convert.ToBase64String(mStream.ToArray())
-        Catch
-            strSerializedFont = String.Empty
-        Finally
-            mStream.Close()
-        End Try
-        Return strSerializedFont
-    End Function
 
 End Class

@@ -240,7 +240,7 @@ Public Class DBPagesLabel
     ''' The font is binary-serialized and Base64-encoded so it fits in a text column of the XML
     ''' file. On any serialization failure an empty string is stored instead of throwing.
     ''' </summary>
-    Private Function SerializeFontObject(ByVal fnt As Font) As String
+    Friend Shared Function SerializeFontObject(ByVal fnt As Font) As String
         Dim strSerializedFont As String
         Dim binSerializer As New BinaryFormatter()
         Dim mStream As New MemoryStream()
