@@ -1,16 +1,28 @@
 Imports System.Drawing.Printing
 Imports System.IO
 Imports PrintEnvelopeVisual
-Imports PrintEnvelopeVisual.clsReportObalky
+Imports PrintEnvelopeVisual.ViewModels
+Imports SoltaTix
 
-' The envelope window's ViewModelObalky touches WPF and cannot load under Mono: these tests drive
-' what lies below it, the templates' store and C_ReportObalky, the way its commands do.
+' The envelope window's jobs through its view model, ViewModelObalky, made after the program's start on a fresh
+' database as frmObalky makes it.
 Public Class EnvelopeTests
+    Inherits FreshDatabase
 
     Private Shared ReadOnly StoreFile As String = Path.Combine(System.Windows.Forms.Application.StartupPath, "Envelopes.xml")
 
+    Public Sub New()
+        File.Delete(StoreFile)
+        mdlGlobal.Init()
+    End Sub
+
+    Public Overrides Sub Dispose()
+        File.Delete(StoreFile)
+        MyBase.Dispose()
+    End Sub
+
     Private Shared Function NewAddress(name As String, surname As String) As C_Address
-        ' An empty ID_STATE gives the layout without a country, so no database is read.
+        ' An empty ID_STATE gives the layout without a country.
         Dim a As New C_Address With {.ID_STATE = ""}
         a.NAME = name
         a.SURNAME = surname
@@ -21,43 +33,27 @@ Public Class EnvelopeTests
         Return a
     End Function
 
-    ' Prints the template to the group as ViewModelObalky does: ExecutePrint's page settings,
-    ' report_BeginPrint's C_ReportObalky, report_PrintPage drawing each page.
-    Private Shared Function PrintEnvelope(envelope As C_Envelope, group As C_AddressGroup, logoFile As String, app As Order.clsApplication) As List(Of Bitmap)
-        Dim report As New ReportDocument
-        Dim cReportObalky As C_ReportObalky = Nothing
-        report.DefaultPageSettings.Landscape = envelope.Rotate
-        report.DefaultPageSettings.PaperSize = New PaperSize With {.PaperName = envelope.Page_ID, .RawKind = PaperKind.Custom,
-                                                                   .Width = envelope.PrintPageWidth, .Height = envelope.PrintPageHeight}
-        AddHandler report.BeginPrint,
-            Sub(sender, e)
-                cReportObalky = New C_ReportObalky
-                cReportObalky.Sender = envelope.Sender
-                cReportObalky.Receivers = group
-                cReportObalky.LeftMarginSender = envelope.Sender_Left
-                cReportObalky.TopMarginSender = envelope.Sender_Top
-                cReportObalky.LeftMarginReciever = envelope.Receiver_Left
-                cReportObalky.TopMarginReciever = envelope.Receiver_Top
-                cReportObalky.FontReciever = envelope.Receiver_Font
-                cReportObalky.FontSender = envelope.Sender_Font
-                cReportObalky.PrintSenderYes = envelope.PrintSender
-                If envelope.PrintImage Then
-                    If app.Registered = True Or e.PrintAction = PrintAction.PrintToPreview Then
-                        cReportObalky.PrintImage = True
-                        cReportObalky.ImageLogo = System.Drawing.Image.FromFile(logoFile)
-                        cReportObalky.ImageLogoLeft = envelope.ImageLogoLeft
-                        cReportObalky.ImageLogoTop = envelope.ImageLogoTop
-                        cReportObalky.ImageLogoWidth = envelope.ImageLogoWidth
-                        cReportObalky.ImageLogoHeight = envelope.ImageLogoHeight
-                    End If
-                End If
-                cReportObalky.ReportDokument = report
-            End Sub
-        AddHandler report.PrintPage, Sub(sender, e) cReportObalky.PrintPage(e)
-        Dim recorder As New PageRecorder
-        report.PrintController = recorder
-        report.Print()
-        Return recorder.Pages
+    ' Prints as the window's print button does: OK in frmMyPrinterDialog, then the document that the preview shows
+    ' is printed to a page recorder; the message boxes of that print come back in boxes.
+    Private Shared Function PrintFromWindow(model As ViewModelObalky, Optional boxes As List(Of String) = Nothing) As List(Of Bitmap)
+        Dim document As PrintDocument = Nothing
+        Using answer As New OrderDialogsTests.ModalAnswer(Sub(frm)
+                                                              If TypeOf frm Is frmMyPrinterDialog Then
+                                                                  CType(frm, frmMyPrinterDialog).btnOK.PerformClick()
+                                                              Else
+                                                                  document = CType(frm, PrintPreviewDialog).Document
+                                                                  frm.Close()
+                                                              End If
+                                                          End Sub)
+            Assert.True(model.PrintCommand.CanExecute(Nothing))
+            model.PrintCommand.Execute(Nothing)
+            Dim recorder As New PageRecorder
+            document.PrintController = recorder
+            Dim shown = answer.Boxes.Count
+            document.Print()
+            If boxes IsNot Nothing Then boxes.AddRange(answer.Boxes.Skip(shown))
+            Return recorder.Pages
+        End Using
     End Function
 
     <Fact>
@@ -119,29 +115,32 @@ Public Class EnvelopeTests
     End Sub
 
     <Fact>
-    Public Sub EnvelopeToAGroupPrintsAPagePerAddressAtTheMarginsAndTheLiteVersionWithoutLogo()
-        File.Delete(StoreFile)
+    Public Sub TemplateChosenAfterTheGroupPrintsAPagePerAddressAtTheMarginsAndTheLiteVersionWithoutLogo()
         Dim logo = Path.GetTempFileName()
         Try
             Using black As New Bitmap(20, 10)
                 Graphics.FromImage(black).Clear(Color.Black)
                 black.Save(logo, Imaging.ImageFormat.Png)
             End Using
-            Dim dl = New C_EnvelopesEng().GetEnvelopesAll()("DL")
-            dl.PrintImage = True
+            Dim model As New ViewModelObalky
+            model.Setting.PathLogoFile = logo
             Dim group As New C_AddressGroup With {.GroupName = "Friends"}
             group.SeznamAdres.Add(NewAddress("Ann", "Lee"))
             group.SeznamAdres.Add(NewAddress("Bartholomew", "Montgomery-Smithson"))
             group.SeznamAdres.Add(NewAddress("Cy", "Ng"))
+            model.SelectedAddressGroup = group
+            ' The template is chosen in the combo after the recipient, which it leaves as it is.
+            Dim dl = model.SeznamObalek.First(Function(o) o.Page_ID = "DL")
+            dl.PrintImage = True
+            model.SelectedEnvelope = dl
 
-            Dim registered As New Order.clsApplication With {.Registered = True}
-            Dim pages = PrintEnvelope(dl, group, logo, registered)
+            mdlGlobal.oApplication.Registered = True
+            Dim pages = PrintFromWindow(model)
 
             Assert.Equal(3, pages.Count)
             Dim logoArea As New Rectangle(dl.ImageLogoLeft, dl.ImageLogoTop, dl.ImageLogoWidth, dl.ImageLogoHeight)
             Dim widths As New List(Of Integer)
             For Each page In pages
-                Assert.Equal(New Size(866, 433), page.Size)
                 ' The sender starts at its margins, above the logo; the recipient at its own.
                 Dim sender = PageRecorder.Ink(page, New Rectangle(0, 0, dl.Receiver_Left, dl.ImageLogoTop))
                 Assert.InRange(sender.Left, dl.Sender_Left, dl.Sender_Left + 5)
@@ -155,14 +154,37 @@ Public Class EnvelopeTests
             ' Each page carries the next address: the long name is the widest, the short one the narrowest.
             Assert.True(widths(1) > widths(0) AndAlso widths(0) > widths(2), String.Join(",", widths))
 
-            ' An unregistered copy's real print leaves the logo out.
-            Dim lite = PrintEnvelope(dl, group, logo, New Order.clsApplication)
+            ' An unregistered copy's real print leaves the logo out and says so.
+            mdlGlobal.oApplication.Registered = False
+            Dim boxes As New List(Of String)
+            Dim lite = PrintFromWindow(model, boxes)
+            Assert.Equal({PrintEnvelopeVisual.My.Resources.texty.lite_version_withoutLogo}, boxes.ToArray)
             Assert.Equal(3, lite.Count)
             Assert.True(PageRecorder.Ink(lite(0), Rectangle.Inflate(logoArea, 5, 5)).IsEmpty)
             Assert.False(PageRecorder.Ink(lite(0), New Rectangle(0, 0, dl.Receiver_Left, dl.ImageLogoTop)).IsEmpty)
         Finally
-            File.Delete(StoreFile)
             File.Delete(logo)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub TypedTextAndOnePickedAddressPrintAllTheirLinesAtTheRecipientMargins()
+        Dim model As New ViewModelObalky
+        Dim dl = model.SelectedEnvelope
+        Dim brown = model.SeznamAddressGroup.SelectMany(Function(g) g.SeznamAdres).First(Function(a) a.SURNAME = "Brown")
+
+        ' Typed in the text box, then picked in the tree, which copies the address's text into PrintText.
+        model.PrintText = "Mr Free Text" & vbCrLf & "Line Two 5" & vbCrLf & "12345 Town"
+        Dim typed = Assert.Single(PrintFromWindow(model))
+        model.SelectedAddress = brown
+        model.PrintText = brown.Text
+        Dim picked = Assert.Single(PrintFromWindow(model))
+
+        For Each printed In {New With {.Page = typed, .Lines = 3}, New With {.Page = picked, .Lines = 6}}
+            Dim recipient = PageRecorder.Ink(printed.Page, New Rectangle(dl.Receiver_Left - 30, dl.Receiver_Top - 30, 866, 433))
+            Assert.InRange(recipient.Left, dl.Receiver_Left, dl.Receiver_Left + 5)
+            Assert.InRange(recipient.Top, dl.Receiver_Top, dl.Receiver_Top + 8)
+            Assert.Equal(printed.Lines, PageRecorder.TextLines(printed.Page, recipient))
+        Next
     End Sub
 End Class

@@ -13,7 +13,7 @@ Public Class OrderDialogsTests
     ' test waits on one: a timer on the test's thread hands each new modal window to the answer (posted, so
     ' a box the answer opens is answered too), which closes it; a message box is closed after its text is
     ' kept in Boxes. A window still open 5 seconds later is closed, and the test fails instead of waiting.
-    Private Class ModalAnswer
+    Friend Class ModalAnswer
         Implements IDisposable
 
         Private WithEvents timer As New System.Windows.Forms.Timer With {.Interval = 50}

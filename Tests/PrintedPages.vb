@@ -34,4 +34,14 @@ Friend Class PageRecorder
         Next
         Return found
     End Function
+
+    ' How many lines of text the area holds: runs of rows with ink, parted by blank rows.
+    Public Shared Function TextLines(page As Bitmap, area As Rectangle) As Integer
+        Dim blank = True
+        For y = area.Top To area.Bottom - 1
+            Dim inked = Not Ink(page, New Rectangle(area.Left, y, area.Width, 1)).IsEmpty
+            If inked And blank Then TextLines += 1
+            blank = Not inked
+        Next
+    End Function
 End Class

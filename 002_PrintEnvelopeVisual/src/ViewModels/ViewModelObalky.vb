@@ -118,9 +118,8 @@ Public Class ViewModelObalky
             OnPropertyChanged("PageSizeWidth")
             OnPropertyChanged("PageSizeHeight")
 
-            ' Tisknout holds whichever of envelope, group or text was set last; BeginPrint chooses
-            ' the receiver by its runtime type.
-            Tisknout = value
+            ' Tisknout is left as it is: it holds the group or text chosen last, and BeginPrint
+            ' chooses the receiver by its runtime type.
 
         End Set
     End Property
