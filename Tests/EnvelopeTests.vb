@@ -58,60 +58,55 @@ Public Class EnvelopeTests
 
     <Fact>
     Public Sub TemplatesStoreStartsWithDLAndKeepsNewEditedAndDeletedTemplates()
-        File.Delete(StoreFile)
-        Try
-            ' The first start writes the usual sizes; the window opens the settings' default template.
-            Dim cfg As New clsCfgEnvelopeDB
-            cfg.LoadDefaultSettings()
-            Dim seznam = New C_EnvelopesEng().GetEnvelopesAll()
-            Dim dl = seznam(cfg.Last_Used_ID)
-            Assert.Equal({866, 433}, {dl.PageSizeWidth, dl.PageSizeHeight})
-            Assert.False(dl.Dirty)
-            Dim pocet = seznam.Count
+        ' The first start writes the usual sizes; the window opens the settings' default template.
+        Dim cfg As New clsCfgEnvelopeDB
+        cfg.LoadDefaultSettings()
+        Dim seznam = New C_EnvelopesEng().GetEnvelopesAll()
+        Dim dl = seznam(cfg.Last_Used_ID)
+        Assert.Equal({866, 433}, {dl.PageSizeWidth, dl.PageSizeHeight})
+        Assert.False(dl.Dirty)
+        Dim pocet = seznam.Count
 
-            ' New as ExecuteAddEnvelope makes it: a copy of the selected one, renamed and resized in frmEnvelope.
-            Dim nova = dl.DeepCopy
-            nova.IsNew = True
-            nova.IsEdit = False
-            nova.Page_ID = "Test"
-            nova.PageSizeWidth = 900
-            nova.PageSizeHeight = 450
-            seznam.Add(nova)
-            Assert.True(nova.Update())
-            Assert.False(nova.Dirty)
+        ' New as ExecuteAddEnvelope makes it: a copy of the selected one, renamed and resized in frmEnvelope.
+        Dim nova = dl.DeepCopy
+        nova.IsNew = True
+        nova.IsEdit = False
+        nova.Page_ID = "Test"
+        nova.PageSizeWidth = 900
+        nova.PageSizeHeight = 450
+        seznam.Add(nova)
+        Assert.True(nova.Update())
+        Assert.False(nova.Dirty)
 
-            ' A second template of the same name is refused and not stored.
-            Dim dvojnik = nova.DeepCopy
-            dvojnik.Page_ID = "Test"
-            dvojnik.IsNew = True
-            dvojnik.IsEdit = False
-            Assert.False(dvojnik.Update())
+        ' A second template of the same name is refused and not stored.
+        Dim dvojnik = nova.DeepCopy
+        dvojnik.Page_ID = "Test"
+        dvojnik.IsNew = True
+        dvojnik.IsEdit = False
+        Assert.False(dvojnik.Update())
 
-            ' Edited and saved as ExecuteSave saves, then read back with its fonts.
-            Dim znovu = New C_EnvelopesEng().GetEnvelopesAll()
-            Assert.Equal(pocet + 1, znovu.Count)
-            Dim test = znovu("Test")
-            Assert.Equal({900, 450, dl.Sender_Left}, {test.PageSizeWidth, test.PageSizeHeight, test.Sender_Left})
-            Assert.Equal(dl.Sender_Font.SizeInPoints, test.Sender_Font.SizeInPoints)
-            test.Receiver_Left = 500
-            test.Receiver_Font = New Font(dl.Receiver_Font.FontFamily, 14, FontStyle.Italic)
-            znovu.Update()
-            test = New C_EnvelopesEng().GetEnvelopesAll()("Test")
-            Assert.Equal(500, test.Receiver_Left)
-            Assert.Equal(14, test.Receiver_Font.SizeInPoints)
-            Assert.Equal(FontStyle.Italic, test.Receiver_Font.Style)
+        ' Edited and saved as ExecuteSave saves, then read back with its fonts.
+        Dim znovu = New C_EnvelopesEng().GetEnvelopesAll()
+        Assert.Equal(pocet + 1, znovu.Count)
+        Dim test = znovu("Test")
+        Assert.Equal({900, 450, dl.Sender_Left}, {test.PageSizeWidth, test.PageSizeHeight, test.Sender_Left})
+        Assert.Equal(dl.Sender_Font.SizeInPoints, test.Sender_Font.SizeInPoints)
+        test.Receiver_Left = 500
+        test.Receiver_Font = New Font(dl.Receiver_Font.FontFamily, 14, FontStyle.Italic)
+        znovu.Update()
+        test = New C_EnvelopesEng().GetEnvelopesAll()("Test")
+        Assert.Equal(500, test.Receiver_Left)
+        Assert.Equal(14, test.Receiver_Font.SizeInPoints)
+        Assert.Equal(FontStyle.Italic, test.Receiver_Font.Style)
 
-            ' Deleted as ExecuteDeleteEnvelope deletes: it leaves the list and the file.
-            test.IsEdit = False
-            test.Delete()
-            Assert.True(test.Update())
-            Assert.DoesNotContain(test, test.Parent)
-            Dim posledni = New C_EnvelopesEng().GetEnvelopesAll()
-            Assert.Equal(pocet, posledni.Count)
-            Assert.Null(posledni("Test"))
-        Finally
-            File.Delete(StoreFile)
-        End Try
+        ' Deleted as ExecuteDeleteEnvelope deletes: it leaves the list and the file.
+        test.IsEdit = False
+        test.Delete()
+        Assert.True(test.Update())
+        Assert.DoesNotContain(test, test.Parent)
+        Dim posledni = New C_EnvelopesEng().GetEnvelopesAll()
+        Assert.Equal(pocet, posledni.Count)
+        Assert.Null(posledni("Test"))
     End Sub
 
     <Fact>
