@@ -260,4 +260,32 @@ Public Class AddressBookTests
         Assert.StartsWith(";Pan.;Jan;Novák;2;", lines.Single(Function(l) l.Contains("Novák")))
     End Sub
 
+    ' After one address has moved, the group it left keeps its own: its other addresses move out as well, and not
+    ' into the group they are in.
+    <Fact>
+    Public Sub MoveDialogMovesASecondAddressOutOfTheGroupTheFirstLeft()
+        Using frm As New frmAddressMove
+            frm.Show()
+            System.Windows.Forms.Application.DoEvents()
+            Dim left = frm.AddreesEdit1.TreeView1
+            Dim right = frm.AddreesEdit2.TreeView1
+            Dim brownId = Scalar("select ID from ""Address"" where SURNAME = 'Brown'")
+            Dim novakId = Scalar("select ID from ""Address"" where SURNAME starting with 'Nov'")
+            left.SelectedNode = left.Nodes("0003").Nodes(brownId)
+            right.SelectedNode = right.Nodes("0001")
+            frm.btnLeftToRight.PerformClick()
+
+            left.SelectedNode = left.Nodes("0003").Nodes(novakId)
+            right.SelectedNode = right.Nodes("0003")
+            Assert.False(frm.btnLeftToRight.Enabled)
+            right.SelectedNode = right.Nodes("0001")
+            Assert.True(frm.btnLeftToRight.Enabled)
+            frm.btnLeftToRight.PerformClick()
+
+            Assert.Equal("0001", Scalar("select GROUP_ID from ""Address"" where ID = " & novakId))
+            Assert.Equal(0, left.Nodes("0003").Nodes.Count)
+            Assert.Equal(2, right.Nodes("0001").Nodes.Count)
+        End Using
+    End Sub
+
 End Class

@@ -225,7 +225,7 @@ Public Class addreesEdit
 
         oSourceFolder.SeznamAdres.Remove(oItem)
         oDestinFolder.SeznamAdres.Add(oItem)
-        oItem.ParentList.ParentGroup = oDestinFolder
+        oItem.ParentList = oDestinFolder.SeznamAdres
         oNode.Remove()
         oDestinF.Nodes.Add(oItem.Address_ID, NazevAdresy(oItem), 1)
 
