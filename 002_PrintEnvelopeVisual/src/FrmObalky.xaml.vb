@@ -117,6 +117,7 @@ Public Class frmObalky
     ''' </summary>
     Private Sub MouseLeftButtonUp(ByVal sender As Object, ByVal e As System.Windows.Input.MouseButtonEventArgs)
         MovingObject = Nothing
+        sender.ReleaseMouseCapture()
 
         Path1.Visibility = System.Windows.Visibility.Hidden
         Path2.Visibility = System.Windows.Visibility.Hidden
@@ -232,6 +233,8 @@ Public Class frmObalky
         LastArrowYPos = FirstArrowYPos
 
         MovingObject = sender
+        ' Moves and the release keep coming to the element while the pointer is off it.
+        sender.CaptureMouse()
 
     End Sub
 
