@@ -9,7 +9,7 @@ Imports System.Windows.Media
 ''' any element rescales them all.
 ''' </summary>
 Public Class GlobalScaleTransformBehaviour
-    Private Shared sm_AttachedControls As List(Of FrameworkElement)
+    Private Shared sm_AttachedControls As List(Of WeakReference)
     Public Shared ReadOnly IsScaledProperty As DependencyProperty = DependencyProperty.RegisterAttached("IsScaled", GetType(Boolean), GetType(GlobalScaleTransformBehaviour), New UIPropertyMetadata(False, New PropertyChangedCallback(AddressOf IsScaledChanged)))
 
     Public Shared Function GetIsScaled(element As DependencyObject) As Boolean
@@ -31,12 +31,14 @@ Public Class GlobalScaleTransformBehaviour
         If element IsNot Nothing Then
             If Equals(e.NewValue, True) Then
                 ' WPF raises this callback only when the value changes, so an element is not added
-                ' twice. The list keeps it until IsScaled goes back to False.
-                sm_AttachedControls.Add(element)
+                ' twice. The list holds it weakly, so it keeps no closed window alive, and drops the
+                ' elements already collected.
+                sm_AttachedControls.RemoveAll(Function(w) Not w.IsAlive)
+                sm_AttachedControls.Add(New WeakReference(element))
                 ' A newly marked element takes the current shared scale, not its own ScaleValue.
                 element.LayoutTransform = New ScaleTransform(sm_CurrentScale, sm_CurrentScale)
             Else
-                sm_AttachedControls.Remove(element)
+                sm_AttachedControls.RemoveAll(Function(w) w.Target Is element)
                 element.LayoutTransform = New ScaleTransform(1, 1)
             End If
         End If
@@ -55,6 +57,8 @@ Public Class GlobalScaleTransformBehaviour
         If element Is Nothing Then
             Throw New ArgumentNullException("element")
         End If
+        ' Setting the value an element already holds raises no change, so the shared scale is set here.
+        If GetScaleValue(element) = value Then ScaleValueChanged(element, New DependencyPropertyChangedEventArgs(ScaleValueProperty, value, value))
         element.SetValue(ScaleValueProperty, value)
     End Sub
 
@@ -66,14 +70,14 @@ Public Class GlobalScaleTransformBehaviour
         ' For example, 1.5 zooms every marked element to 150%.
         sm_CurrentScale = CDbl(e.NewValue)
         SyncLock sm_AttachedControls
-            For Each item As FrameworkElement In sm_AttachedControls.ToList()
+            For Each item As FrameworkElement In sm_AttachedControls.Select(Function(w) w.Target).OfType(Of FrameworkElement)().ToList()
                 item.LayoutTransform = New ScaleTransform(sm_CurrentScale, sm_CurrentScale)
             Next
         End SyncLock
     End Sub
 
     Shared Sub New()
-        sm_AttachedControls = New List(Of FrameworkElement)()
+        sm_AttachedControls = New List(Of WeakReference)()
     End Sub
     Private Shared sm_CurrentScale As Double = 1.0
 End Class
