@@ -91,12 +91,13 @@ Public Class UCAddressEdit
         tmpNewGroup.IsNew = True
         frm.oAddressGroup = tmpNewGroup
         frm.ModeForm = frmAddressGroup.mode.Add
+        frm.oSeznamAddressGroup = SeznamAddressGroup
         If frm.ShowDialog = Forms.DialogResult.OK Then
-            frm.oSeznamAddressGroup = SeznamAddressGroup
             SeznamAddressGroup.Add(tmpNewGroup)
             tmpNewGroup.Parent = SeznamAddressGroup
             tmpNewGroup.Update()
         End If
+        frm.Dispose()
     End Sub
     Function CanNewGroup() As Boolean
         Return True
@@ -162,6 +163,7 @@ Public Class UCAddressEdit
             SelectedAddressGroup.IsEdit = True
             SelectedAddressGroup.Update()
         End If
+        frm.Dispose()
     End Sub
     Function CanRenameGroup() As Boolean
         If SelectedAddressGroup Is Nothing Then Return False
@@ -206,6 +208,7 @@ Public Class UCAddressEdit
             ' SelectedAddressGroup and refreshes PrintText.
             tmpTreeViewItem.IsSelected = True
         End If
+        frm.Dispose()
     End Sub
     Function CanNewAddress() As Boolean
         If SelectedAddressGroup Is Nothing Then Return False
@@ -253,6 +256,7 @@ Public Class UCAddressEdit
             ' The preview text is refreshed because the edit may have changed the address text.
             PrintText = SelectedAddress.Text
         End If
+        frm.Dispose()
     End Sub
     Function CanEditAddress() As Boolean
         If SelectedAddress Is Nothing Then Return False
@@ -281,6 +285,7 @@ Public Class UCAddressEdit
             End If
 
         End If
+        frm.Dispose()
     End Sub
     Function CanHledejAdresu() As Boolean
         Return True
@@ -430,9 +435,11 @@ Public Class UCAddressEdit
             ' After a confirmed import, the group's addresses are reloaded.
             If frm.ShowDialog = Forms.DialogResult.OK Then
                 Dim tmpEng As New C_AddressEng
+                SelectedAddressGroup.SeznamAdres.Clear()
                 tmpEng.GetAddressByGROUP(SelectedAddressGroup)
             End If
         End If
+        frm.Dispose()
 
     End Sub
     Function CanImportAddress() As Boolean
@@ -457,6 +464,7 @@ Public Class UCAddressEdit
         If frm.ShowDialog = Forms.DialogResult.OK Then
 
         End If
+        frm.Dispose()
     End Sub
     Function CanExportAddress() As Boolean
         If SelectedAddressGroup Is Nothing Then Return False

@@ -45,13 +45,14 @@ Public Class addreesEdit
         oNewIGroup.IsNew = True
         fNewGroup.oAddressGroup = oNewIGroup
         fNewGroup.ModeForm = frmAddressGroup.mode.Add
+        fNewGroup.oSeznamAddressGroup = oSeznamAddressGroup
         If fNewGroup.ShowDialog() = DialogResult.OK Then
-            fNewGroup.oSeznamAddressGroup = oSeznamAddressGroup
             oSeznamAddressGroup.Add(oNewIGroup)
             oNewIGroup.Parent = oSeznamAddressGroup
             oNewIGroup.Update()
             TreeView1.Nodes.Add(oNewIGroup.AddressGroup_ID, oNewIGroup.GroupName)
         End If
+        fNewGroup.Dispose()
     End Sub
 
     Private Sub btnRenameGroup_Click(sender As System.Object, e As System.EventArgs) Handles btnRenameGroup.Click
@@ -70,6 +71,7 @@ Public Class addreesEdit
             oAddressGroup.IsEdit = True
             oAddressGroup.Update()
         End If
+        frmg.Dispose()
         ' This runs whether or not the dialog returned OK, so the node shows whatever GroupName
         ' holds afterwards.
         TreeView1.SelectedNode.Text = oAddressGroup.GroupName
@@ -141,6 +143,7 @@ Public Class addreesEdit
             TreeView1.SelectedNode.Nodes.Add(oNewItem.Address_ID, NazevAdresy(oNewItem), 1)
             TreeView1.SelectedNode.Expand()
         End If
+        fItemEdit.Dispose()
 
     End Sub
 
@@ -248,6 +251,7 @@ Public Class addreesEdit
             oItem.IsEdit = True
             oItem.Update()
         End If
+        fItemEdit.Dispose()
         TreeView1.SelectedNode.Text = NazevAdresy(oItem)
 
         txtAddressView.Text = SelectedAddress.Text
@@ -315,13 +319,14 @@ Public Class addreesEdit
     End Sub
 
     ''' <summary>
-    ''' Every folder is searched for the dragged node's key. Dragging a folder node matches no
-    ''' address, so nothing is dragged. Only Copy is offered.
+    ''' Every folder is searched for the dragged node's key. A folder node drags nothing. Only
+    ''' Copy is offered.
     ''' </summary>
     Private Sub TreeView1_ItemDrag(sender As System.Object, e As System.Windows.Forms.ItemDragEventArgs) Handles TreeView1.ItemDrag
         Dim oAdress As C_Address
         Dim oAddressGroup As C_AddressGroup
 
+        If e.Item.Level <> 1 Then Exit Sub
 
         For Each oAddressGroup In oSeznamAddressGroup
             For Each oAdress In oAddressGroup.SeznamAdres
@@ -358,6 +363,7 @@ Public Class addreesEdit
                 addreesEdit_Load(oFImoport, e)
             End If
         End If
+        oFImoport.Dispose()
     End Sub
 
     Private Sub btnExport_Click(sender As System.Object, e As System.EventArgs) Handles btnExport.Click
@@ -366,6 +372,7 @@ Public Class addreesEdit
         If oFExport.ShowDialog = DialogResult.OK Then
 
         End If
+        oFExport.Dispose()
     End Sub
 
     Dim mvarSelectionOnly As Boolean = False

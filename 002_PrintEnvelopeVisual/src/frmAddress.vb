@@ -54,10 +54,11 @@ Public Class frmAddress
 
         Dim sForma As String = StateSelection1.SelectState.FORMAT
 
-        ' Everything is hidden first, so only fields listed for the selected state stay visible.
-        ' Names without a control are skipped.
+        ' Everything is hidden and required first, so only fields listed for the selected state stay
+        ' visible and only those it lists as optional are optional. Names without a control are skipped.
         For Each aiI As Control In gbFields.Controls
             aiI.Visible = False
+            DirectCast(aiI, AddressItem).Required = True
         Next
         For Each x As String In StateSelection1.SelectState.ViditelnePolozky
 

@@ -97,8 +97,8 @@ Public Class frmImport
 
     Private Sub DataGridView1_CellMouseDown(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseDown
         ' A row index of -1 is the column header, so only header drags start a drag, and the
-        ' payload is the column index.
-        If (e.Button = Windows.Forms.MouseButtons.Left) And (e.RowIndex <= -1) Then
+        ' payload is the column index; the corner cell left of the headers is no column.
+        If (e.Button = Windows.Forms.MouseButtons.Left) And (e.RowIndex <= -1) And (e.ColumnIndex > -1) Then
             Dim index As Integer = e.ColumnIndex
             Me.DataGridView1.DoDragDrop(index, DragDropEffects.Copy)
         End If
