@@ -260,4 +260,43 @@ Public Class AddressBookTests
         Assert.StartsWith(";Pan.;Jan;Novák;2;", lines.Single(Function(l) l.Contains("Novák")))
     End Sub
 
+    <Fact>
+    Public Sub CopiedAddressIsEditedAndStoredWithoutChangingTheOriginal()
+        Dim customers = New C_AddressGroupEng().GetAddressGroupAll()(3)
+        Dim brown = customers.SeznamAdres.First(Function(a) a.SURNAME = "Brown")
+        Dim changed As New List(Of String)
+        AddHandler brown.PropertyChanged, Sub(s, e) changed.Add(e.PropertyName)
+        Dim copy = brown.DeepCopy
+        copy.SURNAME = "Smith"
+        Assert.Equal("Brown", brown.SURNAME)
+        Assert.Empty(changed)
+        customers.SeznamAdres.Add(copy)
+        customers.SeznamAdres.UpdateItems()
+        Assert.Equal("Brown,Novák,Smith", Scalar("select list(trim(SURNAME), ',') from (select SURNAME from ""Address"" where GROUP_ID = '0003' order by 1)"))
+    End Sub
+
+    <Fact>
+    Public Sub NestedGroupOfACountryFormatDropsOnlyItsOwnBrackets()
+        Dim state = New C_StateEng().GetStateAll().VychoziZeme
+        state.FORMAT = "[<NAME>[<SPACE><SURNAME>]<BR>]<LOCALITY>"
+        Dim item As New C_Address With {.State = state}
+        item.NAME = "Jane"
+        item.SURNAME = "Miller"
+        item.LOCALITY = "Springfield"
+        Assert.Equal("Jane  Miller" & vbCrLf & "Springfield", item.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AddressFromTypedLinesStoresEachLineInItsRow()
+        ' As UCAddressEdit's new address starts from the lines typed in its text box.
+        Dim customers = New C_AddressGroupEng().GetAddressGroupAll()(3)
+        Dim item As New C_Address("Jane Miller" & vbCrLf & "12 Main Street" & vbCrLf & "Springfield")
+        item.IsNew = True
+        item.ParentList = customers.SeznamAdres
+        item.State = New C_StateEng().GetStateAll().VychoziZeme
+        customers.SeznamAdres.Add(item)
+        customers.SeznamAdres.UpdateItems()
+        Assert.Equal("Jane Miller|12 Main Street|Springfield", Scalar("select trim(ADDRESSROW1) || '|' || trim(ADDRESSROW2) || '|' || trim(ADDRESSROW3) from ""Address"" where ID = " & item.Address_ID))
+    End Sub
+
 End Class

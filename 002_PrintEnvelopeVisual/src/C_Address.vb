@@ -130,11 +130,15 @@ Public Class C_Address
 
     ''' <summary>
     ''' Clears Address_ID and sets IsNew so that Update stores the copy as a new row instead of
-    ''' overwriting the source. IsEdit and IsDeleted keep the source's values.
+    ''' overwriting the source. IsEdit and IsDeleted keep the source's values. The copy has its own
+    ''' field values and keys, and none of the source's listeners.
     ''' </summary>
     Public Function DeepCopy() As C_Address
         'zkopírování adresního výpisu na nový záznam
         Dim f As C_Address = DirectCast(Me.MemberwiseClone(), C_Address)
+        f.MemoryCollection = New Dictionary(Of String, String)(MemoryCollection)
+        f.PolePrvku = DirectCast(PolePrvku.Clone(), ArrayList)
+        f.PropertyChangedEvent = Nothing
         f.Address_ID = ""
         f.IsNew = True
         Return f
@@ -243,6 +247,8 @@ Public Class C_Address
             'zpracování údajů
             MemoryCollection("APARTMENT") = Value
             Call OnPropertyChanged("APARTMENT")
+            Call OnPropertyChanged("Text")
+            Call OnPropertyChanged("NahledName")
         End Set
     End Property
     Public Property FLOOR() As String
@@ -565,9 +571,8 @@ Public Class C_Address
                         ' Replace drops every identical copy of the group in the template at once.
                         TextAdresy = TextAdresy.Replace(hranaS, "")
                     Else ' tiskne formát pro daný stát, když nejsou čtvercové závorky
-                        ' Keeps the content: strips every [ before this ] (not only the group's
-                        ' own) and cuts out the ] itself.
-                        HranaZBezS = TextAdresy.Substring(0, PoziceHranaZ).Replace("[", "")
+                        ' Keeps the content: cuts out the group's own [ and its ].
+                        HranaZBezS = TextAdresy.Substring(0, PoziceHranaZ).Remove(PoziceHranaS, 1)
                         TextAdresy = HranaZBezS & TextAdresy.Substring(PoziceHranaZ + 1)
                     End If
                 End While
@@ -717,7 +722,7 @@ Public Class C_Address
     Private Sub AdresaZTextu(ByVal Text As String)
         Dim isr As Integer = 1
         Dim ss As String
-        For Each ss In Text.Split(vbCr)
+        For Each ss In Text.Replace(vbCrLf, vbCr).Split(vbCr)
             If isr = 1 Then
                 ADDRESSROW1 = ss
             ElseIf isr = 2 Then
@@ -729,7 +734,7 @@ Public Class C_Address
             ElseIf isr = 5 Then
                 ADDRESSROW5 = ss
             Else
-                ADDRESSROW5 += ss
+                ADDRESSROW5 += vbCrLf & ss
             End If
             isr += 1
         Next
