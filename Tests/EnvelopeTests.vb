@@ -83,6 +83,8 @@ Public Class EnvelopeTests
         dvojnik.Page_ID = "Test"
         dvojnik.IsNew = True
         dvojnik.IsEdit = False
+        ' Resized in frmEnvelope: the stored "Test" keeps its own size.
+        dvojnik.PageSizeWidth = 1000
         Assert.False(dvojnik.Update())
 
         ' Edited and saved as ExecuteSave saves, then read back with its fonts.
@@ -149,7 +151,8 @@ Public Class EnvelopeTests
             ' Each page carries the next address: the long name is the widest, the short one the narrowest.
             Assert.True(widths(1) > widths(0) AndAlso widths(0) > widths(2), String.Join(",", widths))
 
-            ' An unregistered copy's real print leaves the logo out and says so.
+            ' An unregistered copy's real print leaves the logo out and says so. The same document prints the group
+            ' again after its previews, all three addresses.
             mdlGlobal.oApplication.Registered = False
             Dim boxes As New List(Of String)
             Dim lite = PrintFromWindow(model, boxes)
@@ -181,5 +184,27 @@ Public Class EnvelopeTests
             Assert.InRange(recipient.Top, dl.Receiver_Top, dl.Receiver_Top + 8)
             Assert.Equal(printed.Lines, PageRecorder.TextLines(printed.Page, recipient))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub AddressPickedAgainAfterAGroupPrintsThatAddress()
+        Dim model As New ViewModelObalky
+        Dim customers = model.SeznamAddressGroup.First(Function(g) g.GroupName = "Customers")
+        Dim brown = customers.SeznamAdres.First(Function(a) a.SURNAME = "Brown")
+        Dim dl = model.SelectedEnvelope
+
+        ' As UCAddressEdit's tree sets them: Brown, then the group, then Brown again, whose text PrintText
+        ' already holds, so its binding does not set it again.
+        model.SelectedAddress = brown
+        model.SelectedAddressGroup = Nothing
+        model.PrintText = brown.Text
+        model.SelectedAddressGroup = customers
+        model.SelectedAddress = Nothing
+        model.SelectedAddress = brown
+        model.SelectedAddressGroup = Nothing
+
+        Dim page = Assert.Single(PrintFromWindow(model))
+        Dim recipient = PageRecorder.Ink(page, New Rectangle(dl.Receiver_Left - 30, dl.Receiver_Top - 30, 866, 433))
+        Assert.Equal(6, PageRecorder.TextLines(page, recipient))
     End Sub
 End Class

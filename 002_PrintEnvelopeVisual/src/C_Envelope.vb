@@ -443,9 +443,9 @@ Implements System.ComponentModel.INotifyPropertyChanged
         Dim DB As New DBEnvelopes()
         Dim blnChanged As Boolean = False
 
-        ' A new envelope whose fields were set also has IsEdit, so UpdatePage runs for it before
-        ' InsertPage.
-        If Me.IsEdit Then 'if Is Change then
+        ' A new envelope whose fields were set also has IsEdit; its row does not exist yet, so
+        ' only InsertPage runs for it.
+        If Me.IsEdit And Not Me.IsNew Then 'if Is Change then
             Try
                 If Not DB.UpdatePage(Page_ID, PageSizeWidth, PageSizeHeight, PageLeftMargin, Receiver, Sender, PrintSender, Sender_Left, Sender_Top, Receiver_Left, Receiver_Top, Rotate, Sender_Font, Receiver_Font, PrintImage, ImageLogoTop, ImageLogoLeft, ImageLogoHeight, ImageLogoWidth) Then
                     ' nic se neupdatnulo
@@ -475,6 +475,7 @@ Neupdatnulo:
                         GoTo Nevlozil
                     End If
                     Me.IsNew = False
+                    Me.IsEdit = False
                     blnChanged = True
                 Catch
                     Throw

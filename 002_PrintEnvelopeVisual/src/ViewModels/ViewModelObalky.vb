@@ -118,8 +118,8 @@ Public Class ViewModelObalky
             OnPropertyChanged("PageSizeWidth")
             OnPropertyChanged("PageSizeHeight")
 
-            ' Tisknout is left as it is: it holds the group or text chosen last, and BeginPrint
-            ' chooses the receiver by its runtime type.
+            ' Tisknout is left as it is: it holds the group, address or text chosen last, and
+            ' BeginPrint chooses the receiver by its runtime type.
 
         End Set
     End Property
@@ -150,7 +150,7 @@ Public Class ViewModelObalky
             _selectedAddressGroup = value
             OnPropertyChanged("SelectedAddressGroup")
 
-            Tisknout = value
+            If value IsNot Nothing Then Tisknout = value
 
         End Set
     End Property
@@ -163,7 +163,7 @@ Public Class ViewModelObalky
         Set(value As C_Address)
             _selectedAddress = value
             OnPropertyChanged("SelectedAddress")
-
+            If value IsNot Nothing Then Tisknout = value
 
         End Set
     End Property
