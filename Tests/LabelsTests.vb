@@ -130,4 +130,18 @@ Public Class LabelsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CancelledEditGivesTheFontBackWithTheNumbers()
+        Using f As New frmLabels
+            Dim Stranka = f.SelectedPage
+            Dim Pismo = Stranka.PageLabelsFont
+            ' A changed count and then a font, as btnFont_Click sets it.
+            f.nudColumnsCount.Value = 3
+            Stranka.PageLabelsFont = New Font(FontFamily.GenericSerif, 20)
+            Stranka.Cancel()
+            Assert.Equal(2, Stranka.ColumnsCount)
+            Assert.Same(Pismo, Stranka.PageLabelsFont)
+        End Using
+    End Sub
+
 End Class

@@ -281,6 +281,7 @@ Public Class C_PageLabels
         old_mvarRowsDistanc = mvarRowsDistanc
         old_mvarColumnsCount = mvarColumnsCount
         old_mvarRowsCount = mvarRowsCount
+        old_mvarPageLabelsFont = mvarPageLabelsFont
 
         'Set editing flag for this record only
         mvarIsEdit = True
@@ -316,6 +317,7 @@ Public Class C_PageLabels
             mvarRowsDistanc = old_mvarRowsDistanc
             mvarColumnsCount = old_mvarColumnsCount
             mvarRowsCount = old_mvarRowsCount
+            mvarPageLabelsFont = old_mvarPageLabelsFont
             mvarIsEdit = False
         End If
         mvarIsNew = False
