@@ -80,4 +80,20 @@ Public Class StartTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub UnitSavedInTheSettingsHoldsAfterARestart()
+        mdlGlobal.Init()
+        ' OK on the dialog as it opens: inches, and English, which it stores as "en".
+        Using frm As New frmSetting
+            frm.Show()
+            System.Windows.Forms.Application.DoEvents()
+            frm.btnOK.PerformClick()
+        End Using
+
+        mdlGlobal.oFbConnection.Close()
+        mdlGlobal.Init()
+        Assert.Equal("en", Thread.CurrentThread.CurrentCulture.Name)
+        Assert.Equal(mdlGlobal.SystemUnits.Inch, mdlGlobal.UserUnit)
+    End Sub
+
 End Class

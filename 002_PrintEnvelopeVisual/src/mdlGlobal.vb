@@ -68,9 +68,8 @@ Module mdlGlobal
 
         oApplication.cenaBezDPH_CZK = 350
 
-        ' Runs last and replaces the unit read from the settings with one chosen by culture, so
-        ' the settings value does not outlast Init.
-        UserUnitSelection()
+        ' The unit is chosen by culture only when the settings hold none.
+        If oApplicationSettings.unit = "" Then UserUnitSelection()
 
     End Sub
 
