@@ -135,6 +135,32 @@ Public Class SoltaTixTests
     End Sub
 
     <Fact>
+    Public Sub LengthSwitchedToMmKeepsItsMaximumAndTellsListenersTheSameLength()
+        ' As the labels window sets it up: a 50 inch maximum and a 30 inch page.
+        Dim length As New ucLenght With {.Maximum_Inch_x_100 = 5000, .Value_Inch_x_100 = 3000}
+        Dim heard As New List(Of Double)
+        AddHandler length.ValueChanged, Sub() heard.Add(length.Value_Inch_x_100)
+        length.SelectedUnit = ucLenght.UnitsLenght.mm
+        Assert.Equal(762D, length.NumericUpDown1.Value)
+        Assert.Equal(3000, length.Value_Inch_x_100, 6)
+        Assert.Equal(5000, length.Maximum_Inch_x_100, 6)
+        Assert.Equal(3000, heard.Single, 6)
+
+        length.SelectedUnit = ucLenght.UnitsLenght.inch
+        Assert.Equal(5000, length.Maximum_Inch_x_100, 6)
+        Assert.Equal(3000, heard.Last, 6)
+    End Sub
+
+    <Fact>
+    Public Sub SenderAndRecipientGiveBackTheSettingsTheyAreGiven()
+        Dim sender As New UCRichSender With {.SenderEnabled = True}
+        Assert.True(sender.SenderEnabled)
+        Dim recipient As New UCRichRecipient With {.RecipientEnabled = True, .SelectedUnit = UCRichRecipient.UnitsLenght.mm}
+        Assert.True(recipient.RecipientEnabled)
+        Assert.Equal(UCRichRecipient.UnitsLenght.mm, recipient.SelectedUnit)
+    End Sub
+
+    <Fact>
     Public Sub PrinterDialogChoosesTheClosestPaperAndRatesIt()
         Dim doc = PdfDocument(New PaperSize("Custom", 500, 1000))
         Using dialog As New frmMyPrinterDialog With {.printDoc = doc, .Metric = False}

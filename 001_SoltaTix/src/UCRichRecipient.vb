@@ -9,6 +9,7 @@ Public Class UCRichRecipient
             Return mvarSelectedUnit
         End Get
         Set(ByVal value As UnitsLenght)
+            mvarSelectedUnit = value
             ' Both position fields always share one unit.
             ucLenghtLeft.SelectedUnit = value
             ucLenghtTop.SelectedUnit = value
@@ -27,7 +28,7 @@ Public Class UCRichRecipient
             Return chkPrintRecipient.Checked
         End Get
         Set(ByVal value As Boolean)
-            chkPrintRecipient.Enabled = value
+            chkPrintRecipient.Checked = value
         End Set
     End Property
     Public Property RecipientText As String

@@ -36,7 +36,7 @@ Public Class UCRichSender
             Return Me.chkPrintSender.Checked
         End Get
         Set(value As Boolean)
-            Me.chkPrintSender.Enabled = value
+            Me.chkPrintSender.Checked = value
         End Set
     End Property
 

@@ -52,17 +52,19 @@ Public Class ucLenght
         End Get
         Set(ByVal value As UnitsLenght)
             If value <> mvarSelectedUnit Then
+                mvarSelectedUnit = value
                 Select Case value
                     Case UnitsLenght.mm
                         Me.lblUnit.Text = "mm"
-                        ' Keeps the same length in the new unit; ValueChanged raised here fires
-                        ' before mvarSelectedUnit is updated.
+                        ' Keeps the same length and maximum in the new unit; ValueChanged raised
+                        ' here fires after mvarSelectedUnit is updated.
+                        NumericUpDown1.Maximum = CDec(NumericUpDown1.Maximum * 25.4)
                         NumericUpDown1.Value = CDec(NumericUpDown1.Value * 25.4)
                     Case Else
                         Me.lblUnit.Text = "Inch"
                         NumericUpDown1.Value = CDec(NumericUpDown1.Value / 25.4)
+                        NumericUpDown1.Maximum = CDec(NumericUpDown1.Maximum / 25.4)
                 End Select
-                mvarSelectedUnit = value
             End If
 
         End Set
