@@ -34,6 +34,7 @@ Public Class DayMonthArray : Inherits CollectionBase
             ' Take the tile off the host before RemoveAt, while Item can still find it in the
             ' list.
             HostForm.Controls.Remove(Me.Item(Me.Count - 1))
+            Me.Item(Me.Count - 1).Dispose()
             List.RemoveAt(Me.Count - 1)
         End If
     End Sub

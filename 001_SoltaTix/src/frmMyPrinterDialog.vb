@@ -236,8 +236,8 @@ Public Class frmMyPrinterDialog
         Dim HeightInCm As String
         Dim WidthInCm As String
         If Metric Then
-            WidthInCm = CStr(mvarRequiredPaperSize.Width / 100 * 25.4) & " cm"
-            HeightInCm = CStr(mvarRequiredPaperSize.Height / 100 * 25.4) & " cm"
+            WidthInCm = CStr(mvarRequiredPaperSize.Width / 100 * 2.54) & " cm"
+            HeightInCm = CStr(mvarRequiredPaperSize.Height / 100 * 2.54) & " cm"
         Else
             WidthInCm = CStr(mvarRequiredPaperSize.Width / 100) & " inch"
             HeightInCm = CStr(mvarRequiredPaperSize.Height / 100) & " inch"
@@ -250,16 +250,16 @@ Public Class frmMyPrinterDialog
             URL_Help &= "printhelp.example"
         End If
         URL_Help &= "/modules.php?name=ProgramsHelp" & _
-            "&amp;id=101" & _
-            "&amp;width=" & WidthInCm & _
-            "&amp;height=" & HeightInCm
+            "&id=101" & _
+            "&width=" & WidthInCm & _
+            "&height=" & HeightInCm
         'newlang je nastaven automaticky podle jazyka co má nainstalován program a tím připočítá program
         'na konec toto setování.
 
         If System.Threading.Thread.CurrentThread.CurrentCulture.Name = "cs-CZ" Then
-            URL_Help &= "&amp;newlang=czech"
+            URL_Help &= "&newlang=czech"
         Else
-            URL_Help &= "&amp;newlang=english"
+            URL_Help &= "&newlang=english"
         End If
 
 
