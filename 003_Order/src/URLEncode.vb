@@ -13,7 +13,9 @@ Public Class URLEncode
         Dim i As Integer
 
         For i = 1 To Len(StringToEncode)
-            TempAns = TempAns + URLEncode_Char(CStr(Mid(StringToEncode, i, 1)), UsePlusRatherThanHexForSpace) ' Go Through All of the Characters
+            Dim n As Integer = If(Char.IsSurrogatePair(StringToEncode, i - 1), 2, 1) ' A Surrogate Pair Is One Character
+            TempAns = TempAns + URLEncode_Char(CStr(Mid(StringToEncode, i, n)), UsePlusRatherThanHexForSpace) ' Go Through All of the Characters
+            i += n - 1
         Next i
 
         Return TempAns
@@ -24,12 +26,12 @@ Public Class URLEncode
         Return "%" + hexchars.Substring(_decimal >> 4, 1) + hexchars.Substring(_decimal And 15, 1)
     End Function
 
-    Private Function URLEncode_Char(ByVal str As Char, Optional ByVal UsePlusRatherThanHexForSpace As Boolean = True) ' Encodes Each Letter 
+    Private Function URLEncode_Char(ByVal str As String, Optional ByVal UsePlusRatherThanHexForSpace As Boolean = True) ' Encodes Each Letter 
         Dim Temp_Result As String = ""
 
         Dim c As String = str
-        Dim i As Int32 = AscW(str)
-        If (unreserved.IndexOf(str) <> -1) Then
+        Dim i As Int32 = If(str.Length = 2, Char.ConvertToUtf32(str, 0), AscW(str))
+        If (unreserved.IndexOf(str(0)) <> -1) Then
             Temp_Result += c
         ElseIf (i < 128) Then
             If (UsePlusRatherThanHexForSpace And (i = 32)) Then

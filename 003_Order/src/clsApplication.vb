@@ -172,13 +172,15 @@ Public Class clsApplication
             WR.Method = "POST"
             WR.ContentLength = bytes.Length
             Try
-                WR.GetRequestStream.Write(bytes, 0, bytes.Length)
-
-                Dim response As WebResponse = WR.GetResponse
-                Using stream As New StreamReader(response.GetResponseStream)
-                    odpoved = Trim(stream.ReadToEnd).Replace(Chr(10), "")
+                Using requestStream As Stream = WR.GetRequestStream
+                    requestStream.Write(bytes, 0, bytes.Length)
                 End Using
-                response.Close()
+
+                Using response As WebResponse = WR.GetResponse
+                    Using stream As New StreamReader(response.GetResponseStream)
+                        odpoved = Trim(stream.ReadToEnd).Replace(Chr(10), "")
+                    End Using
+                End Using
             Catch ex As Exception
                 Select Case odpovedTyp
                     Case "verze"

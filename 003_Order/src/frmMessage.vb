@@ -74,7 +74,9 @@ Public Class frmMessage
         ' ContentLength must be set before GetRequestStream is called.
         request.ContentLength = byteArray.Length
         Try
-            request.GetRequestStream().Write(byteArray, 0, byteArray.Length)
+            Using requestStream As Stream = request.GetRequestStream()
+                requestStream.Write(byteArray, 0, byteArray.Length)
+            End Using
             Dim webResponse As WebResponse = request.GetResponse
             Using reader As New StreamReader(webResponse.GetResponseStream)
                 ' The server's reply replaces the user's message in the text box.
@@ -96,8 +98,10 @@ Public Class frmMessage
 
         ' Mid is 1-based, so CurChr runs 1 to Len; an empty string returns "".
         Do Until CurChr - 1 = Len(StringToEncode)
-            TempAns += URLEncode_Char(Mid(StringToEncode, CurChr, 1), UsePlusRatherThanHexForSpace)
-            CurChr += 1
+            ' A surrogate pair is one character outside the basic plane and is encoded as one.
+            Dim n As Integer = If(Char.IsSurrogatePair(StringToEncode, CurChr - 1), 2, 1)
+            TempAns += URLEncode_Char(Mid(StringToEncode, CurChr, n), UsePlusRatherThanHexForSpace)
+            CurChr += n
         Loop
 
         Return TempAns
@@ -110,14 +114,14 @@ Public Class frmMessage
     End Function
 
     ''' <summary>
-    ''' Encodes one character as UTF-8 percent escapes. For example, "é" (233) gives "%C3%A9" and
-    ''' "€" (U+20AC) gives "%E2%82%AC".
+    ''' Encodes one character as UTF-8 percent escapes. For example, "é" (233) gives "%C3%A9",
+    ''' "€" (U+20AC) gives "%E2%82%AC" and a surrogate pair such as U+1F600 gives "%F0%9F%98%80".
     ''' </summary>
-    Function URLEncode_Char(ByVal str As Char, Optional ByVal UsePlusRatherThanHexForSpace As Boolean = True)
+    Function URLEncode_Char(ByVal str As String, Optional ByVal UsePlusRatherThanHexForSpace As Boolean = True)
         Dim result As String = ""
         Dim strch As String = str
-        Dim ch As Integer = Convert.ToInt32(str)
-        If unreserved.IndexOf(str) <> -1 Then
+        Dim ch As Integer = If(str.Length = 2, Char.ConvertToUtf32(str, 0), Convert.ToInt32(str(0)))
+        If unreserved.IndexOf(str(0)) <> -1 Then
             result += strch
         ElseIf ch < 128 Then
             ' By default a space becomes "+", as in form encoding.

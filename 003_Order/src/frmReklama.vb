@@ -7,8 +7,14 @@ Public Class frmReklama
         Dim resp As System.Net.HttpWebResponse
         Try
             resp = req.GetResponse
-            pic = Image.FromStream(resp.GetResponseStream)
-            resp.Close()
+            Try
+                ' A copy, since an image read from a stream needs that stream for as long as it lives.
+                Using streamed As Image = Image.FromStream(resp.GetResponseStream)
+                    pic = New Bitmap(streamed)
+                End Using
+            Finally
+                resp.Close()
+            End Try
             pb.Image = pic
         Catch ex As Exception
 
@@ -49,9 +55,11 @@ Public Class frmReklama
             Dim request As System.Net.WebRequest = System.Net.WebRequest.Create(url)
             request.Timeout = 30000
 
-            Dim reply As System.Net.WebResponse = request.GetResponse
-            Dim reader As New System.IO.StreamReader(reply.GetResponseStream)
-            txt = reader.ReadToEnd
+            Using reply As System.Net.WebResponse = request.GetResponse
+                Using reader As New System.IO.StreamReader(reply.GetResponseStream)
+                    txt = reader.ReadToEnd
+                End Using
+            End Using
         Catch ex As Exception
 
             MsgBox(My.Resources.texty.nedostupny_soubor_url)
