@@ -52,11 +52,11 @@ Public Class OrderTests
         Try
             Dim app As New Order.clsApplication With {.AplikaceName = "TiskObalek"}
             Thread.CurrentThread.CurrentCulture = New CultureInfo("cs-CZ")
-            Assert.Equal("http://www.lanvitix.cz/modules.php?name=Prodej&amp;mySelect=1&amp;newlang=czech&amp;currency=CZK", app.GetURLObjednawkaWEB)
+            Assert.Equal("http://www.lanvitix.cz/modules.php?name=Prodej&mySelect=1&newlang=czech&currency=CZK", app.GetURLObjednawkaWEB)
             Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
-            Assert.Equal("http://www.lanvitix.cz/modules.php?name=Prodej&amp;mySelect=1&amp;newlang=english", app.GetURLObjednawkaWEB)
+            Assert.Equal("http://www.lanvitix.cz/modules.php?name=Prodej&mySelect=1&newlang=english", app.GetURLObjednawkaWEB)
             app.AplikaceName = "PrintEnvelopeVisual"
-            Assert.Equal("http://www.lanvitix.cz/modules.php?name=Prodej&amp;newlang=english", app.GetURLObjednawkaWEB)
+            Assert.Equal("http://www.lanvitix.cz/modules.php?name=Prodej&newlang=english", app.GetURLObjednawkaWEB)
         Finally
             Thread.CurrentThread.CurrentCulture = saved
         End Try

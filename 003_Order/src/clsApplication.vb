@@ -114,26 +114,26 @@ Public Class clsApplication
         Dim URL As String = "http://www.lanvitix.cz/modules.php?name=Prodej"
         Select Case AplikaceName
             Case "TiskObalek"
-                URL = URL & "&amp;mySelect=1"
+                URL = URL & "&mySelect=1"
             Case "RKFakturace"
-                URL = URL & "&amp;mySelect=2"
+                URL = URL & "&mySelect=2"
             Case "TiskStravenek"
-                URL = URL & "&amp;mySelect=4"
+                URL = URL & "&mySelect=4"
             Case "RKWebCam"
-                URL = URL & "&amp;mySelect=5"
+                URL = URL & "&mySelect=5"
             Case "Laborator"
-                URL = URL & "&amp;mySelect=3"
+                URL = URL & "&mySelect=3"
         End Select
 
         If Threading.Thread.CurrentThread.CurrentCulture.Name = "cs-CZ" Then
-            URL = URL & "&amp;newlang=czech"
+            URL = URL & "&newlang=czech"
         Else
-            URL = URL & "&amp;newlang=english"
+            URL = URL & "&newlang=english"
         End If
 
         Select Case Threading.Thread.CurrentThread.CurrentCulture.Name
             Case "cs-CZ"
-                URL = URL & "&amp;currency=CZK"
+                URL = URL & "&currency=CZK"
         End Select
 
         Return URL
