@@ -130,4 +130,33 @@ Public Class LabelsTests
         End Using
     End Sub
 
+    ' A millimetre file of an older version is turned into the inch file on the first read.
+    <Fact>
+    Public Sub MillimetreFileIsConvertedToHundredthsOfAnInch()
+        Dim Stary As New DataSet
+        Dim Tabulka = Stary.Tables.Add("PagesLabels")
+        For Each Sloupec In {"Page_ID", "Address", "PageSizeWidth", "PageSizeHeight", "LeftCornerDistanc", "UpCornerDistanc", "ColumnsDistanc", "RowsDistanc", "ColumnsCount", "RowsCount", "PageLabelsFont"}
+            Tabulka.Columns.Add(Sloupec)
+        Next
+        Tabulka.Rows.Add("A4", "Address", 210, 297, 5, 10, 105, 254, 2, 1, "")
+        Stary.WriteXml(Path.Combine(System.Windows.Forms.Application.StartupPath, "PagesLabels.xml"))
+
+        Dim A4 = New C_PageLabelsEng().GetPagesLabelsAll()("A4")
+        Assert.Equal({827, 1169, 20, 39, 413, 1000}, {A4.PageSizeWidth, A4.PageSizeHeight, A4.LeftCornerDistanc, A4.UpCornerDistanc, A4.ColumnsDistanc, A4.RowsDistanc})
+    End Sub
+
+    ' A new format that is edited before it is saved is written once, and the others stay as they were.
+    <Fact>
+    Public Sub NewFormatEditedBeforeSavingKeepsTheOtherFormatsOnce()
+        Dim Seznam = New C_PageLabelsEng().GetPagesLabelsAll()
+        Dim Novy As New C_PageLabels With {.Page_ID = "Letter", .PageSizeWidth = 850, .PageSizeHeight = 1100, .ColumnsCount = 3, .RowsCount = 10, .PageLabelsFont = New Font("Arial", 10)}
+        Seznam.AddNew(Novy)
+        Novy.AddNew()
+        Novy.Edit()
+        Novy.ColumnsDistanc = 275
+        Seznam.Update()
+        Assert.Equal({"A4", "A5", "Letter"}, New C_PageLabelsEng().GetPagesLabelsAll().Select(Function(p) p.Page_ID).ToArray)
+        Assert.Equal(275, New C_PageLabelsEng().GetPagesLabelsAll()("Letter").ColumnsDistanc)
+    End Sub
+
 End Class

@@ -48,6 +48,7 @@ Public Class DBPagesLabel
         Dim thisRow As DataRow
         ' The whole file is read again on every call, and the whole dataset is written back after
         ' the change.
+        oDataSet.Clear()
         oDataSet.ReadXml(DBListPagesLabels_filename)
 
         Dim Table As DataTable = oDataSet.Tables("PagesLabels")
@@ -82,6 +83,7 @@ Public Class DBPagesLabel
                         ByVal RowsCount As Integer, ByVal PageLabelsFont As Font) As Boolean
 
         Dim thisRow As DataRow
+        oDataSet.Clear()
         oDataSet.ReadXml(DBListPagesLabels_filename)
         Dim Table As DataTable = oDataSet.Tables("PagesLabels")
         thisRow = Table.NewRow()
@@ -109,6 +111,7 @@ Public Class DBPagesLabel
 
     Function DeletePage(ByVal Page_ID As String) As Boolean
         Dim thisRow As DataRow
+        oDataSet.Clear()
         oDataSet.ReadXml(DBListPagesLabels_filename)
 
         Dim Table As DataTable = oDataSet.Tables("PagesLabels")
@@ -131,6 +134,7 @@ Public Class DBPagesLabel
     ''' caller holds.
     ''' </summary>
     Function GetAllRecords() As DataSet
+        oDataSet.Clear()
         oDataSet.ReadXml(DBListPagesLabels_filename)
         Return oDataSet
     End Function
@@ -225,8 +229,8 @@ Public Class DBPagesLabel
             thisRow("LeftCornerDistanc") = CType(thisRow("LeftCornerDistanc"), Double) / 25.4 * 100
             thisRow("UpCornerDistanc") = CType(thisRow("UpCornerDistanc"), Double) / 25.4 * 100
 
-            thisRow("ColumnsDistanc") = CType(thisRow("ColumnsDistanc"), Double) / 25.4 * 10
-            thisRow("RowsDistanc") = CType(thisRow("RowsDistanc"), Double) / 25.4 * 10
+            thisRow("ColumnsDistanc") = CType(thisRow("ColumnsDistanc"), Double) / 25.4 * 100
+            thisRow("RowsDistanc") = CType(thisRow("RowsDistanc"), Double) / 25.4 * 100
 
         Next
 
