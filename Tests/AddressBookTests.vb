@@ -260,4 +260,33 @@ Public Class AddressBookTests
         Assert.StartsWith(";Pan.;Jan;Novák;2;", lines.Single(Function(l) l.Contains("Novák")))
     End Sub
 
+    ' A street type given to a new address is stored and prints by the country's format.
+    <Fact>
+    Public Sub NewAddressKeepsItsStreetType()
+        Dim customers = New C_AddressGroupEng().GetAddressGroupAll()(3)
+        Dim item As New C_Address("") With {.IsNew = True, .State = New C_StateEng().GetStateAll()("USA")}
+        item.SURNAME = "Miller"
+        item.HOUSE_NUMBER = "12"
+        item.STREET_NAME = "Main"
+        item.STREET_TYPE = "Avenue"
+        customers.SeznamAdres.Add(item)
+        item.ParentList = customers.SeznamAdres
+        customers.SeznamAdres.UpdateItems()
+
+        Dim reloaded = New C_AddressEng().GetAddressAll().Single(Function(a) a.SURNAME = "Miller")
+        Assert.Equal("Avenue", reloaded.STREET_TYPE)
+        Assert.Contains("12  Main  Avenue", reloaded.Text)
+    End Sub
+
+    ' A country's changed salutation options are stored with its other fields.
+    <Fact>
+    Public Sub ChangedCountryKeepsItsSalutationOptions()
+        Dim usa = New C_StateEng().GetStateAll()("USA")
+        usa.OPTION_SALUTATION = "Mr.;Mister|Ms.;Miss"
+        usa.IsEdit = True
+        usa.Update()
+
+        Assert.Equal("Mr.;Mister|Ms.;Miss", New C_StateEng().GetStateAll()("USA").OPTION_SALUTATION)
+    End Sub
+
 End Class

@@ -115,7 +115,7 @@ Public Class C_AddressGroup
 
             If Me.IsDeleted Then
                 DB.Delete(Me.AddressGroup_ID)
-                Me.IsEdit = False
+                Me.IsDeleted = False
             End If
         End If
         Return True

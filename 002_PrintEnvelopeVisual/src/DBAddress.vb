@@ -97,11 +97,11 @@ Public Class DBAddress
                 MAXID = 1
             End If
         Next
-        ' The Finally block is empty, so any exception from the insert reaches the caller
-        ' unchanged.
+        ' The Finally block only releases the commands, so any exception from the insert reaches
+        ' the caller unchanged.
         Try
             NewCommand.Connection = oFbConnection
-            NewCommand.CommandText = "insert into " & Chr(34) & "Address" & Chr(34) & " (" & Chr(34) & "ID" & Chr(34) & "," & Chr(34) & "GROUP_ID" & Chr(34) & "," & Chr(34) & "ID_STATE" & Chr(34) & "," & Chr(34) & "COMPANY" & Chr(34) & "," & Chr(34) & "SALUTATION" & Chr(34) & "," & Chr(34) & "NAME" & Chr(34) & "," & Chr(34) & "SURNAME" & Chr(34) & "," & Chr(34) & "HOUSE_NUMBER" & Chr(34) & "," & Chr(34) & "OFFICE_BOX_NUMBER" & Chr(34) & "," & Chr(34) & "BUILDING" & Chr(34) & "," & Chr(34) & "SUB_BUILDING" & Chr(34) & "," & Chr(34) & "APARTMENT" & Chr(34) & "," & Chr(34) & "FLOOR" & Chr(34) & "," & Chr(34) & "STREET_NAME" & Chr(34) & "," & Chr(34) & "BUILDING_NUMBER" & Chr(34) & "," & Chr(34) & "POSTAL_CODE" & Chr(34) & "," & Chr(34) & "DEPENDENT_LOCALITY" & Chr(34) & "," & Chr(34) & "DOUBLE_DEPENDENT_LOCALITY" & Chr(34) & "," & Chr(34) & "LOCALITY" & Chr(34) & "," & Chr(34) & "URBANISATION" & Chr(34) & "," & Chr(34) & "STREET_NUMBER" & Chr(34) & "," & Chr(34) & "STREET_DIRECTION" & Chr(34) & "," & Chr(34) & "CIVIC_NUMBER" & Chr(34) & "," & Chr(34) & "UNIT_NUMBER" & Chr(34) & "," & Chr(34) & "ADDRESSROW1" & Chr(34) & "," & Chr(34) & "ADDRESSROW2" & Chr(34) & "," & Chr(34) & "ADDRESSROW3" & Chr(34) & "," & Chr(34) & "ADDRESSROW4" & Chr(34) & "," & Chr(34) & "ADDRESSROW5" & Chr(34) & "," & Chr(34) & "PROVINCE_ABBREVIATION" & Chr(34) & "," & Chr(34) & "PROVINCE" & Chr(34) & "," & Chr(34) & "PRINT_COUNTRY" & Chr(34) & ") values (@ID,@Group_ID,@ID_STATE,@COMPANY,@SALUTATION,@NAME,@SURNAME,@HOUSE_NUMBER,@OFFICE_BOX_NUMBER,@BUILDING,@SUB_BUILDING,@APARTMENT,@FLOOR,@STREET_NAME,@BUILDING_NUMBER,@POSTAL_CODE,@DEPENDENT_LOCALITY,@DOUBLE_DEPENDENT_LOCALITY,@LOCALITY,@URBANISATION,@STREET_NUMBER,@STREET_DIRECTION,@CIVIC_NUMBER,@UNIT_NUMBER,@ADDRESSROW1,@ADDRESSROW2,@ADDRESSROW3,@ADDRESSROW4,@ADDRESSROW5,@PROVINCE_ABBREVIATION,@PROVINCE,@PRINT_COUNTRY)"
+            NewCommand.CommandText = "insert into " & Chr(34) & "Address" & Chr(34) & " (" & Chr(34) & "ID" & Chr(34) & "," & Chr(34) & "GROUP_ID" & Chr(34) & "," & Chr(34) & "ID_STATE" & Chr(34) & "," & Chr(34) & "COMPANY" & Chr(34) & "," & Chr(34) & "SALUTATION" & Chr(34) & "," & Chr(34) & "NAME" & Chr(34) & "," & Chr(34) & "SURNAME" & Chr(34) & "," & Chr(34) & "HOUSE_NUMBER" & Chr(34) & "," & Chr(34) & "OFFICE_BOX_NUMBER" & Chr(34) & "," & Chr(34) & "BUILDING" & Chr(34) & "," & Chr(34) & "SUB_BUILDING" & Chr(34) & "," & Chr(34) & "APARTMENT" & Chr(34) & "," & Chr(34) & "FLOOR" & Chr(34) & "," & Chr(34) & "STREET_NAME" & Chr(34) & "," & Chr(34) & "STREET_TYPE" & Chr(34) & "," & Chr(34) & "BUILDING_NUMBER" & Chr(34) & "," & Chr(34) & "POSTAL_CODE" & Chr(34) & "," & Chr(34) & "DEPENDENT_LOCALITY" & Chr(34) & "," & Chr(34) & "DOUBLE_DEPENDENT_LOCALITY" & Chr(34) & "," & Chr(34) & "LOCALITY" & Chr(34) & "," & Chr(34) & "URBANISATION" & Chr(34) & "," & Chr(34) & "STREET_NUMBER" & Chr(34) & "," & Chr(34) & "STREET_DIRECTION" & Chr(34) & "," & Chr(34) & "CIVIC_NUMBER" & Chr(34) & "," & Chr(34) & "UNIT_NUMBER" & Chr(34) & "," & Chr(34) & "ADDRESSROW1" & Chr(34) & "," & Chr(34) & "ADDRESSROW2" & Chr(34) & "," & Chr(34) & "ADDRESSROW3" & Chr(34) & "," & Chr(34) & "ADDRESSROW4" & Chr(34) & "," & Chr(34) & "ADDRESSROW5" & Chr(34) & "," & Chr(34) & "PROVINCE_ABBREVIATION" & Chr(34) & "," & Chr(34) & "PROVINCE" & Chr(34) & "," & Chr(34) & "PRINT_COUNTRY" & Chr(34) & ") values (@ID,@Group_ID,@ID_STATE,@COMPANY,@SALUTATION,@NAME,@SURNAME,@HOUSE_NUMBER,@OFFICE_BOX_NUMBER,@BUILDING,@SUB_BUILDING,@APARTMENT,@FLOOR,@STREET_NAME,@STREET_TYPE,@BUILDING_NUMBER,@POSTAL_CODE,@DEPENDENT_LOCALITY,@DOUBLE_DEPENDENT_LOCALITY,@LOCALITY,@URBANISATION,@STREET_NUMBER,@STREET_DIRECTION,@CIVIC_NUMBER,@UNIT_NUMBER,@ADDRESSROW1,@ADDRESSROW2,@ADDRESSROW3,@ADDRESSROW4,@ADDRESSROW5,@PROVINCE_ABBREVIATION,@PROVINCE,@PRINT_COUNTRY)"
 
             ' The ID is passed as the text form of the computed number, e.g. "8".
             NewCommand.Parameters.AddWithValue("@ID", MAXID.ToString)
@@ -140,7 +140,8 @@ Public Class DBAddress
 
             NewCommand.ExecuteNonQuery()
         Finally
-
+            NewCommand.Dispose()
+            dsCommand.SelectCommand.Dispose()
         End Try
         ' Returned only after the insert succeeded. It is the same number written into the ID
         ' column.

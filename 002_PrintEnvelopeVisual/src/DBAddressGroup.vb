@@ -55,7 +55,8 @@ Public Class DBAddressGroup
 
             NewCommand.ExecuteNonQuery()
         Finally
-
+            NewCommand.Dispose()
+            dsCommand.SelectCommand.Dispose()
         End Try
         ' The returned number has no leading zeros. A caller comparing it with stored GROUP_ID
         ' values must pad it the same way.

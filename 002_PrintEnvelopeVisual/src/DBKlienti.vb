@@ -278,12 +278,13 @@ Public Class DBStates
     Function Update(ByVal ID_STATE As String, ByVal CODE As String, ByVal COUNTRY_NAME As String, ByVal STATE_NAME As String, ByVal FORMAT As String,
                     ByVal OPTION_SALUTATION As String, ByVal OPTION_STREET_TYPE As String, ByVal OPTION_PROVINCE_ABBREVIATION As String, ByVal OPTION_PROVINCE As String) As Boolean
         dsCommand.UpdateCommand = New FbCommand("Update ""STATES"" SET ""CODE""=@CODE,""COUNTRY_NAME""=@COUNTRY_NAME,""STATE_NAME""=@STATE_NAME" &
-                                                ",""FORMAT""=@FORMAT,""OPTION_STREET_TYPE""=@OPTION_STREET_TYPE" &
+                                                ",""FORMAT""=@FORMAT,""OPTION_SALUTATION""=@OPTION_SALUTATION,""OPTION_STREET_TYPE""=@OPTION_STREET_TYPE" &
                                                 ",""OPTION_PROVINCE_ABBREVIATION""=@OPTION_PROVINCE_ABBREVIATION,""OPTION_PROVINCE""=@OPTION_PROVINCE WHERE ""ID_STATE""=@ID_STATE", oFbConnection)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@CODE", CODE)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@COUNTRY_NAME", COUNTRY_NAME)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@STATE_NAME", STATE_NAME)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@FORMAT", FORMAT)
+        dsCommand.UpdateCommand.Parameters.AddWithValue("@OPTION_SALUTATION", OPTION_SALUTATION)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@OPTION_STREET_TYPE", OPTION_STREET_TYPE)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@OPTION_PROVINCE_ABBREVIATION", OPTION_PROVINCE_ABBREVIATION)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@OPTION_PROVINCE", OPTION_PROVINCE)
@@ -317,6 +318,7 @@ Public Class DBStates
 
             fcommand.ExecuteNonQuery()
         Finally
+            fcommand.Dispose()
         End Try
 
         Return True
