@@ -80,4 +80,59 @@ Public Class StartTests
         Next
     End Sub
 
+    ' Statements on the database between two starts, in an attachment of their own.
+    Private Shared Sub Execute(ByVal ParamArray sqls() As String)
+        mdlGlobal.oFbConnection.Close()
+        mdlGlobal.oFbConnection.Open()
+        For Each statement In sqls
+            Using cmd As New FirebirdSql.Data.FirebirdClient.FbCommand(statement, mdlGlobal.oFbConnection)
+                cmd.ExecuteNonQuery()
+            End Using
+        Next
+        mdlGlobal.oFbConnection.Close()
+    End Sub
+
+    ' A database from before 3.1.0.3: no VERSION table, no countries and no settings, addresses with a PSC column and
+    ' group IDs without leading zeros. One start walks every step to 4.0.1.0 and the address stays in its group.
+    <Fact>
+    Public Sub DatabaseWithoutVersionTableIsUpgradedToTheLastVersion()
+        mdlGlobal.Init()
+        Execute("drop table VERSION", "drop table STATES", "drop table SETTING", "drop table ""Address""",
+                "create table ""Address"" (ID Integer NOT NULL, GROUP_ID Char(20) NOT NULL, TITUL_ZA Char(1), COMPANY Char(40), SALUTATION Char(20), NAME Char(20), SURNAME Char(20), HOUSE_NUMBER Char(15), STREET_NAME Char(50), LOCALITY Char(50), PSC Char(6))",
+                "insert into ""Address"" (ID, GROUP_ID, NAME, SURNAME, LOCALITY, PSC) values (1, '3', 'John', 'Brown', 'Fresno', '93650')",
+                "update ""AddressGroup"" set GROUP_ID = trim(leading '0' from GROUP_ID)")
+
+        Using boxes As New OrderDialogsTests.ModalAnswer
+            mdlGlobal.Init()
+            ' Firebird 3 refuses the rebuild's change of the character set; every other statement goes through.
+            Assert.Equal("Update RDB$DATABASE", Assert.Single(boxes.Boxes).Substring(0, 19))
+        End Using
+
+        Assert.Equal("4.0.1.0", Scalar("select APPVERSION from VERSION"))
+        Assert.Equal("111", Scalar("select count(*) from STATES"))
+        Assert.Equal("en-US|inch|0", Scalar("select trim(LANG) || '|' || trim(UNIT) || '|' || DEFAULT_PRINT_COUNTRY from SETTING"))
+        Dim customers = New C_AddressGroupEng().GetAddressGroupAll().Cast(Of C_AddressGroup).Single(Function(g) g.GroupName = "Customers")
+        Assert.Equal("0003", customers.AddressGroup_ID)
+        Dim brown = Assert.Single(customers.SeznamAdres)
+        Assert.Equal("Brown|93650", brown.SURNAME & "|" & brown.POSTAL_CODE)
+    End Sub
+
+    ' The 4.0.0.4 step copies every table, drops and recreates it, and writes the rows back.
+    <Fact>
+    Public Sub Utf8RebuildKeepsEveryAddressField()
+        mdlGlobal.Init()
+        Execute("update ""Address"" set STREET_TYPE = 'Avenue', TITUL_ZA = 'x' where SURNAME = 'Brown'", "update VERSION set APPVERSION = '4.0.0.4'")
+
+        Using boxes As New OrderDialogsTests.ModalAnswer
+            mdlGlobal.Init()
+            Assert.Equal("Update RDB$DATABASE", Assert.Single(boxes.Boxes).Substring(0, 19))
+        End Using
+
+        Assert.Equal("4.0.1.0|ostra", Scalar("select trim(APPVERSION) || '|' || STATUS from VERSION"))
+        Assert.Equal("2|3|1", Scalar("select (select count(*) from ""Address"") || '|' || (select count(*) from ""AddressGroup"") || '|' || (select count(*) from SETTING) from RDB$DATABASE"))
+        Dim brown = New C_AddressEng().GetAddressAll().Single(Function(a) a.SURNAME = "Brown")
+        Assert.Equal("Avenue", brown.STREET_TYPE)
+        Assert.Equal("x", Scalar("select TITUL_ZA from ""Address"" where SURNAME = 'Brown'"))
+    End Sub
+
 End Class

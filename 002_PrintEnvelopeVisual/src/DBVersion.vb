@@ -22,6 +22,7 @@ Public Class DBVersion
     Private Function Check() As Boolean
         Dim dsTest As New DataSet
         Dim CisloVerze As String = ""
+        Dim sZaloha As String = ""
         Dim drFiles() As DataRow
         Dim oBatchExecution As New FirebirdSql.Data.Isql.FbBatchExecution(oFbConnection)
         Try
@@ -149,6 +150,8 @@ Public Class DBVersion
                         End Try
                     End If
                 Next
+                ' SQLToVersion_3200 ends by setting VERSION to 3.2.0.0.
+                CisloVerze = "3.2.0.0"
             End If
             If CisloVerze = "3.2.0.0" Then
                 dsCommand.UpdateCommand = New FirebirdSql.Data.FirebirdClient.FbCommand("UPDATE STATES SET FORMAT = '[<SALUTATION>]<BR>[<NAME>]<SPACE>[<SURNAME>][<BR><COMPANY>]<BR><STREET_NAME><SPACE><HOUSE_NUMBER><BR><POSTAL_CODE><SPACE><LOCALITY><BR><COUNTRY_NAME>' WHERE ID_STATE = 'SVK'", oFbConnection)
@@ -191,7 +194,7 @@ Public Class DBVersion
                 dsCommand.UpdateCommand.Dispose()
                 CisloVerze = "3.2.1.5"
             End If
-            If CisloVerze = "4.0.0.0" Then
+            If CisloVerze = "4.0.0.0" Or CisloVerze = "3.2.1.5" Then
                 dsCommand.UpdateCommand = New FirebirdSql.Data.FirebirdClient.FbCommand("Create table Setting (LANG CHAR(10), UNIT CHAR(4))", oFbConnection)
                 dsCommand.UpdateCommand.ExecuteNonQuery()
                 UserUnitDefault()
@@ -210,6 +213,8 @@ Public Class DBVersion
                 ' sample groups.
                 dsCommand.UpdateCommand = New FirebirdSql.Data.FirebirdClient.FbCommand("Update ""AddressGroup"" SET ""GROUP_ID""= LPAD(TRIM(""GROUP_ID""),4,'0')", oFbConnection)
                 dsCommand.UpdateCommand.ExecuteNonQuery()
+                dsCommand.UpdateCommand = New FirebirdSql.Data.FirebirdClient.FbCommand("Update ""Address"" SET ""GROUP_ID""= LPAD(TRIM(""GROUP_ID""),4,'0')", oFbConnection)
+                dsCommand.UpdateCommand.ExecuteNonQuery()
                 dsCommand.UpdateCommand = New FirebirdSql.Data.FirebirdClient.FbCommand("Update ""VERSION"" SET ""APPVERSION""='4.0.0.4'", oFbConnection)
                 dsCommand.UpdateCommand.ExecuteNonQuery()
                 dsCommand.UpdateCommand.Dispose()
@@ -218,10 +223,15 @@ Public Class DBVersion
 
             '4004 change to UTF8
             If CisloVerze = "4.0.0.4" Then
+                ' The earlier steps' commands still hold their tables; a new attachment lets the
+                ' script below drop them.
+                oFbConnection.Close()
+                oFbConnection.Open()
                 ' File.Copy does not overwrite, so an existing ENVELOPE_4004.FDB makes this throw.
                 ' The outer Catch then skips every later step, and VERSION stays at 4.0.0.4. Both
                 ' paths are relative to the current working directory.
                 File.Copy("ENVELOPE.FDB", "ENVELOPE_4004.FDB")
+                sZaloha = "ENVELOPE_4004.FDB"
                 ' The character set is changed first, and then all five tables are dropped and
                 ' recreated. The rows must already be in dsCopy before this script runs.
                 Dim sql As String = "Update RDB$DATABASE set RDB$CHARACTER_SET_NAME = 'UTF8';" & ControlChars.CrLf & _
@@ -293,11 +303,12 @@ Public Class DBVersion
                 Dim addr As DataRow
                 ' One command object serves every row. Parameters are added per row and cleared
                 ' after each insert so that names do not pile up.
-                dsCommand.InsertCommand = New FirebirdSql.Data.FirebirdClient.FbCommand("insert into ""Address"" (""ID"",""GROUP_ID"",""ID_STATE"",""COMPANY"",""SALUTATION"",""NAME"",""SURNAME"",""HOUSE_NUMBER"",""OFFICE_BOX_NUMBER"",""BUILDING"",""SUB_BUILDING"",""APARTMENT"",""FLOOR"",""STREET_NAME"",""BUILDING_NUMBER"",""POSTAL_CODE"",""DEPENDENT_LOCALITY"",""DOUBLE_DEPENDENT_LOCALITY"",""LOCALITY"",""URBANISATION"",""STREET_NUMBER"",""STREET_DIRECTION"",""CIVIC_NUMBER"",""UNIT_NUMBER"",""PROVINCE_ABBREVIATION"",""PROVINCE"",""PRINT_COUNTRY"",""ADDRESSROW1"",""ADDRESSROW2"",""ADDRESSROW3"",""ADDRESSROW4"",""ADDRESSROW5"") values (@ID,@Group_ID,@ID_STATE,@COMPANY,@SALUTATION,@NAME,@SURNAME,@HOUSE_NUMBER,@OFFICE_BOX_NUMBER,@BUILDING,@SUB_BUILDING,@APARTMENT,@FLOOR,@STREET_NAME,@BUILDING_NUMBER,@POSTAL_CODE,@DEPENDENT_LOCALITY,@DOUBLE_DEPENDENT_LOCALITY,@LOCALITY,@URBANISATION,@STREET_NUMBER,@STREET_DIRECTION,@CIVIC_NUMBER,@UNIT_NUMBER,@PROVINCE_ABBREVIATION,@PROVINCE,@PRINT_COUNTRY,@ADDRESSROW1,@ADDRESSROW2,@ADDRESSROW3,@ADDRESSROW4,@ADDRESSROW5)", oFbConnection)
+                dsCommand.InsertCommand = New FirebirdSql.Data.FirebirdClient.FbCommand("insert into ""Address"" (""ID"",""GROUP_ID"",""ID_STATE"",""TITUL_ZA"",""COMPANY"",""SALUTATION"",""NAME"",""SURNAME"",""HOUSE_NUMBER"",""OFFICE_BOX_NUMBER"",""BUILDING"",""SUB_BUILDING"",""APARTMENT"",""FLOOR"",""STREET_NAME"",""STREET_TYPE"",""BUILDING_NUMBER"",""POSTAL_CODE"",""DEPENDENT_LOCALITY"",""DOUBLE_DEPENDENT_LOCALITY"",""LOCALITY"",""URBANISATION"",""STREET_NUMBER"",""STREET_DIRECTION"",""CIVIC_NUMBER"",""UNIT_NUMBER"",""PROVINCE_ABBREVIATION"",""PROVINCE"",""PRINT_COUNTRY"",""ADDRESSROW1"",""ADDRESSROW2"",""ADDRESSROW3"",""ADDRESSROW4"",""ADDRESSROW5"") values (@ID,@Group_ID,@ID_STATE,@TITUL_ZA,@COMPANY,@SALUTATION,@NAME,@SURNAME,@HOUSE_NUMBER,@OFFICE_BOX_NUMBER,@BUILDING,@SUB_BUILDING,@APARTMENT,@FLOOR,@STREET_NAME,@STREET_TYPE,@BUILDING_NUMBER,@POSTAL_CODE,@DEPENDENT_LOCALITY,@DOUBLE_DEPENDENT_LOCALITY,@LOCALITY,@URBANISATION,@STREET_NUMBER,@STREET_DIRECTION,@CIVIC_NUMBER,@UNIT_NUMBER,@PROVINCE_ABBREVIATION,@PROVINCE,@PRINT_COUNTRY,@ADDRESSROW1,@ADDRESSROW2,@ADDRESSROW3,@ADDRESSROW4,@ADDRESSROW5)", oFbConnection)
                 For Each addr In dsCopy.Tables("Address").Rows
                     dsCommand.InsertCommand.Parameters.AddWithValue("@ID", addr("ID"))
                     dsCommand.InsertCommand.Parameters.AddWithValue("@Group_ID", addr("Group_ID"))
                     dsCommand.InsertCommand.Parameters.AddWithValue("@ID_STATE", addr("ID_STATE"))
+                    dsCommand.InsertCommand.Parameters.AddWithValue("@TITUL_ZA", addr("TITUL_ZA"))
                     dsCommand.InsertCommand.Parameters.AddWithValue("@COMPANY", addr("COMPANY"))
                     dsCommand.InsertCommand.Parameters.AddWithValue("@SALUTATION", addr("SALUTATION"))
                     dsCommand.InsertCommand.Parameters.AddWithValue("@NAME", addr("NAME"))
@@ -373,7 +384,8 @@ Public Class DBVersion
                 dsCommand.InsertCommand = New FirebirdSql.Data.FirebirdClient.FbCommand("insert into ""VERSION"" (""APPVERSION"",""STATUS"") values (@APPVERSION,@STATUS)", oFbConnection)
                 For Each addr In dsCopy.Tables("VERSION").Rows
                     dsCommand.InsertCommand.Parameters.AddWithValue("@APPVERSION", addr("APPVERSION"))
-                    dsCommand.InsertCommand.Parameters.AddWithValue("@STATUS", addr("STATUS"))
+                    ' A VERSION table made by the 3.1.0.3 step above has no STATUS column.
+                    dsCommand.InsertCommand.Parameters.AddWithValue("@STATUS", If(dsCopy.Tables("VERSION").Columns.Contains("STATUS"), addr("STATUS"), DBNull.Value))
                     dsCommand.InsertCommand.ExecuteNonQuery()
                     dsCommand.InsertCommand.Parameters.Clear()
                 Next
@@ -383,6 +395,7 @@ Public Class DBVersion
                 dsCommand.UpdateCommand.ExecuteNonQuery()
                 dsCommand.UpdateCommand.Dispose()
                 CisloVerze = "4.0.0.7"
+                sZaloha = ""
             End If
             ' verze 4.0.0.7
             If CisloVerze = "4.0.0.7" Then
@@ -435,8 +448,14 @@ Public Class DBVersion
         Catch ex As Exception
             ' Each step writes its new version into VERSION only after its own statements have
             ' run. An exception here ends all remaining steps, and the next start resumes from the
-            ' last version written.
+            ' last version written. A failed UTF8 rebuild first puts back the copy taken before it.
             MsgBox(ex.Message)
+            If sZaloha <> "" Then
+                oFbConnection.Close()
+                File.Copy(sZaloha, "ENVELOPE.FDB", True)
+                File.Delete(sZaloha)
+                oFbConnection.Open()
+            End If
         Finally
             ' The adapter is disposed once Check ends, so this instance cannot run the check
             ' again.
