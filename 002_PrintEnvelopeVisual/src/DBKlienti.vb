@@ -48,6 +48,7 @@ Public Class DBPagesLabel
         Dim thisRow As DataRow
         ' The whole file is read again on every call, and the whole dataset is written back after
         ' the change.
+        oDataSet.Clear()
         oDataSet.ReadXml(DBListPagesLabels_filename)
 
         Dim Table As DataTable = oDataSet.Tables("PagesLabels")
@@ -82,6 +83,7 @@ Public Class DBPagesLabel
                         ByVal RowsCount As Integer, ByVal PageLabelsFont As Font) As Boolean
 
         Dim thisRow As DataRow
+        oDataSet.Clear()
         oDataSet.ReadXml(DBListPagesLabels_filename)
         Dim Table As DataTable = oDataSet.Tables("PagesLabels")
         thisRow = Table.NewRow()
@@ -109,6 +111,7 @@ Public Class DBPagesLabel
 
     Function DeletePage(ByVal Page_ID As String) As Boolean
         Dim thisRow As DataRow
+        oDataSet.Clear()
         oDataSet.ReadXml(DBListPagesLabels_filename)
 
         Dim Table As DataTable = oDataSet.Tables("PagesLabels")
@@ -131,6 +134,7 @@ Public Class DBPagesLabel
     ''' caller holds.
     ''' </summary>
     Function GetAllRecords() As DataSet
+        oDataSet.Clear()
         oDataSet.ReadXml(DBListPagesLabels_filename)
         Return oDataSet
     End Function
@@ -225,8 +229,8 @@ Public Class DBPagesLabel
             thisRow("LeftCornerDistanc") = CType(thisRow("LeftCornerDistanc"), Double) / 25.4 * 100
             thisRow("UpCornerDistanc") = CType(thisRow("UpCornerDistanc"), Double) / 25.4 * 100
 
-            thisRow("ColumnsDistanc") = CType(thisRow("ColumnsDistanc"), Double) / 25.4 * 10
-            thisRow("RowsDistanc") = CType(thisRow("RowsDistanc"), Double) / 25.4 * 10
+            thisRow("ColumnsDistanc") = CType(thisRow("ColumnsDistanc"), Double) / 25.4 * 100
+            thisRow("RowsDistanc") = CType(thisRow("RowsDistanc"), Double) / 25.4 * 100
 
         Next
 
@@ -274,12 +278,13 @@ Public Class DBStates
     Function Update(ByVal ID_STATE As String, ByVal CODE As String, ByVal COUNTRY_NAME As String, ByVal STATE_NAME As String, ByVal FORMAT As String,
                     ByVal OPTION_SALUTATION As String, ByVal OPTION_STREET_TYPE As String, ByVal OPTION_PROVINCE_ABBREVIATION As String, ByVal OPTION_PROVINCE As String) As Boolean
         dsCommand.UpdateCommand = New FbCommand("Update ""STATES"" SET ""CODE""=@CODE,""COUNTRY_NAME""=@COUNTRY_NAME,""STATE_NAME""=@STATE_NAME" &
-                                                ",""FORMAT""=@FORMAT,""OPTION_STREET_TYPE""=@OPTION_STREET_TYPE" &
+                                                ",""FORMAT""=@FORMAT,""OPTION_SALUTATION""=@OPTION_SALUTATION,""OPTION_STREET_TYPE""=@OPTION_STREET_TYPE" &
                                                 ",""OPTION_PROVINCE_ABBREVIATION""=@OPTION_PROVINCE_ABBREVIATION,""OPTION_PROVINCE""=@OPTION_PROVINCE WHERE ""ID_STATE""=@ID_STATE", oFbConnection)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@CODE", CODE)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@COUNTRY_NAME", COUNTRY_NAME)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@STATE_NAME", STATE_NAME)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@FORMAT", FORMAT)
+        dsCommand.UpdateCommand.Parameters.AddWithValue("@OPTION_SALUTATION", OPTION_SALUTATION)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@OPTION_STREET_TYPE", OPTION_STREET_TYPE)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@OPTION_PROVINCE_ABBREVIATION", OPTION_PROVINCE_ABBREVIATION)
         dsCommand.UpdateCommand.Parameters.AddWithValue("@OPTION_PROVINCE", OPTION_PROVINCE)
@@ -313,6 +318,7 @@ Public Class DBStates
 
             fcommand.ExecuteNonQuery()
         Finally
+            fcommand.Dispose()
         End Try
 
         Return True
