@@ -174,8 +174,18 @@ Public Class AddressBookTests
             Assert.Null(left.Nodes("0003").Nodes(brownId))
             Assert.Equal("Sample Company... Brown", left.Nodes("0001").Nodes(brownId).Text)
             Assert.NotNull(right.Nodes("0001").Nodes(brownId))
+
+            ' The group Brown left keeps its own: Novák moves out of it as well, and not into it.
+            Dim novakId = Scalar("select ID from ""Address"" where SURNAME starting with 'Nov'")
+            left.SelectedNode = left.Nodes("0003").Nodes(novakId)
+            right.SelectedNode = right.Nodes("0003")
+            Assert.False(frm.btnLeftToRight.Enabled)
+            right.SelectedNode = right.Nodes("0001")
+            frm.btnLeftToRight.PerformClick()
+            Assert.Equal("0001", Scalar("select GROUP_ID from ""Address"" where ID = " & novakId))
+            Assert.Equal(0, left.Nodes("0003").Nodes.Count)
         End Using
-        Assert.Equal("Brown", Assert.Single(New C_AddressGroupEng().GetAddressGroupAll()(1).SeznamAdres).SURNAME)
+        Assert.Equal(2, New C_AddressGroupEng().GetAddressGroupAll()(1).SeznamAdres.Count)
     End Sub
 
     <Fact>
@@ -258,34 +268,6 @@ Public Class AddressBookTests
         Assert.Equal("", lines(1))
         Assert.StartsWith("Sample Company;Dear Sir;John;Brown;3264a;", lines.Single(Function(l) l.Contains("Brown")))
         Assert.StartsWith(";Pan.;Jan;Novák;2;", lines.Single(Function(l) l.Contains("Novák")))
-    End Sub
-
-    ' After one address has moved, the group it left keeps its own: its other addresses move out as well, and not
-    ' into the group they are in.
-    <Fact>
-    Public Sub MoveDialogMovesASecondAddressOutOfTheGroupTheFirstLeft()
-        Using frm As New frmAddressMove
-            frm.Show()
-            System.Windows.Forms.Application.DoEvents()
-            Dim left = frm.AddreesEdit1.TreeView1
-            Dim right = frm.AddreesEdit2.TreeView1
-            Dim brownId = Scalar("select ID from ""Address"" where SURNAME = 'Brown'")
-            Dim novakId = Scalar("select ID from ""Address"" where SURNAME starting with 'Nov'")
-            left.SelectedNode = left.Nodes("0003").Nodes(brownId)
-            right.SelectedNode = right.Nodes("0001")
-            frm.btnLeftToRight.PerformClick()
-
-            left.SelectedNode = left.Nodes("0003").Nodes(novakId)
-            right.SelectedNode = right.Nodes("0003")
-            Assert.False(frm.btnLeftToRight.Enabled)
-            right.SelectedNode = right.Nodes("0001")
-            Assert.True(frm.btnLeftToRight.Enabled)
-            frm.btnLeftToRight.PerformClick()
-
-            Assert.Equal("0001", Scalar("select GROUP_ID from ""Address"" where ID = " & novakId))
-            Assert.Equal(0, left.Nodes("0003").Nodes.Count)
-            Assert.Equal(2, right.Nodes("0001").Nodes.Count)
-        End Using
     End Sub
 
     <Fact>
