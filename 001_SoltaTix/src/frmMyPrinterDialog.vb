@@ -117,7 +117,7 @@ Public Class frmMyPrinterDialog
                 sfParams(0) = PrintSize.PaperName
                 ' Hundredths of an inch divided by 100 and multiplied by 25.4 give millimetres,
                 ' for example 827 gives 210.
-                sfParams(1) = CStr((Math.Round(PrintSize.Height / 100 * 25.4)).ToString) + " X " + CStr((Math.Round(PrintSize.Width / 100 * 25.4)).ToString) 'Cm
+                sfParams(1) = Math.Round(PrintSize.Height / 100 * 25.4).ToString + " X " + Math.Round(PrintSize.Width / 100 * 25.4).ToString 'Cm
                 sfParams(2) = (PrintSize.Height / 100).ToString + " / " + (PrintSize.Width / 100).ToString 'Inch
                 DataGridView1.Rows.Add(sfParams)
                 ' The first size seeds the minimum. Later sizes win only when strictly closer, so
