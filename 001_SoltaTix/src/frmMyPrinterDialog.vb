@@ -65,7 +65,7 @@ Public Class frmMyPrinterDialog
     ''' Procedura naplní cb s dostupnými formáty papíru v momentálně vybrané tiskárně
     ''' </summary>
     Private Sub comboInstalledPrinters_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbPrinters.SelectedIndexChanged
-        Dim iSelectedPaper As Integer = 0
+        Dim iSelectedDiff As Integer = 0
         Dim iSelectedIndex As Integer = -1
 
         If Me.cbPrinters.SelectedIndex <> -1 Then
@@ -123,13 +123,13 @@ Public Class frmMyPrinterDialog
                 ' The first size seeds the minimum. Later sizes win only when strictly closer, so
                 ' on a tie the earlier size in the printer's list is kept.
                 If iPaperSize > 0 Then
-                    If iDiff < iSelectedPaper Then
+                    If iDiff < iSelectedDiff Then
                         iSelectedIndex = iPaperSize
-                        iSelectedPaper = iDiff
+                        iSelectedDiff = iDiff
                     End If
                 Else
                     iSelectedIndex = iPaperSize
-                    iSelectedPaper = iDiff
+                    iSelectedDiff = iDiff
                 End If
             Next
             Me.cbPageSizes.SelectedIndex = iSelectedIndex

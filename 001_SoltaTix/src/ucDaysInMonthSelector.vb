@@ -36,7 +36,7 @@ Public Class UCDaysInMonthSelector
     Public Sub DrawMonthCalendar(ByVal tmpMonthYear As Integer)
         Dim WeekDayNumber As Short
         Dim StartDay As Short
-        Dim StartMonth As Short
+        Dim WeekRow As Short
         Dim intYear As Long
         Dim intMonth As Short
         Dim LastDayMonth As Short
@@ -51,14 +51,14 @@ Public Class UCDaysInMonthSelector
 
         StartDay = 1
         LastDayMonth = LastDayOfMonth(intMonth, intYear)
-        StartMonth = 1
+        WeekRow = 1
         WeekDayNumber = DateTime.ParseExact(intMonth & "/1/" & intYear, "M/d/yyyy", provider).DayOfWeek
         ' DayOfWeek gives Sunday as 0; moving it to 7 makes Monday column 1.
         If WeekDayNumber = 0 Then WeekDayNumber = 7
         For Count = 1 To LastDayMonth
             MyDaysArray.AddNewDay()
             MyDaysArray(Count - 1).Left = 8 + (WeekDayNumber - 1) * MyDaysArray(Count - 1).Width
-            MyDaysArray(Count - 1).Top = 14 + (StartMonth - 1) * MyDaysArray(Count - 1).Height
+            MyDaysArray(Count - 1).Top = 14 + (WeekRow - 1) * MyDaysArray(Count - 1).Height
 
             MyDaysArray(Count - 1).Day = DateTime.ParseExact(intMonth & "/" & Count & "/" & intYear, "M/d/yyyy", provider)
             If WeekDayNumber > 5 Then
@@ -68,7 +68,7 @@ Public Class UCDaysInMonthSelector
             End If
             If WeekDayNumber = 7 Then
                 WeekDayNumber = 1
-                StartMonth += 1
+                WeekRow += 1
             Else
                 WeekDayNumber += 1
             End If
@@ -79,9 +79,9 @@ Public Class UCDaysInMonthSelector
     ''' <summary>
     ''' The day before the first of next month, so February 2024 gives 29.
     ''' </summary>
-    Private Function LastDayOfMonth(ByVal strMonth As String, ByVal strYear As Integer) As Integer
+    Private Function LastDayOfMonth(ByVal strMonth As String, ByVal intYear As Integer) As Integer
         Dim d As Date
-        d = DateTime.ParseExact(strMonth & "/1/" & strYear, "M/d/yyyy", provider)
+        d = DateTime.ParseExact(strMonth & "/1/" & intYear, "M/d/yyyy", provider)
         d = DateAdd("m", 1, d)
         d = DateAdd("d", -1, d)
         LastDayOfMonth = d.Day
