@@ -14,7 +14,7 @@ Public Class URLEncode
 
         For i = 1 To Len(StringToEncode)
             Dim n As Integer = If(Char.IsSurrogatePair(StringToEncode, i - 1), 2, 1) ' A Surrogate Pair Is One Character
-            TempAns = TempAns + URLEncode_Char(CStr(Mid(StringToEncode, i, n)), UsePlusRatherThanHexForSpace) ' Go Through All of the Characters
+            TempAns = TempAns + URLEncode_Char(Mid(StringToEncode, i, n), UsePlusRatherThanHexForSpace) ' Go Through All of the Characters
             i += n - 1
         Next i
 
@@ -29,10 +29,9 @@ Public Class URLEncode
     Private Function URLEncode_Char(ByVal str As String, Optional ByVal UsePlusRatherThanHexForSpace As Boolean = True) ' Encodes Each Letter 
         Dim Temp_Result As String = ""
 
-        Dim c As String = str
         Dim i As Int32 = If(str.Length = 2, Char.ConvertToUtf32(str, 0), AscW(str))
         If (unreserved.IndexOf(str(0)) <> -1) Then
-            Temp_Result += c
+            Temp_Result += str
         ElseIf (i < 128) Then
             If (UsePlusRatherThanHexForSpace And (i = 32)) Then
                 Temp_Result += "+"

@@ -119,10 +119,9 @@ Public Class frmMessage
     ''' </summary>
     Function URLEncode_Char(ByVal str As String, Optional ByVal UsePlusRatherThanHexForSpace As Boolean = True)
         Dim result As String = ""
-        Dim strch As String = str
         Dim ch As Integer = If(str.Length = 2, Char.ConvertToUtf32(str, 0), Convert.ToInt32(str(0)))
         If unreserved.IndexOf(str(0)) <> -1 Then
-            result += strch
+            result += str
         ElseIf ch < 128 Then
             ' By default a space becomes "+", as in form encoding.
             If UsePlusRatherThanHexForSpace And ch = &H20 Then
