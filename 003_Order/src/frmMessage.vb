@@ -20,7 +20,7 @@ Public Class frmMessage
     ''' False. Phone is optional.
     ''' </summary>
     Private Function Kontrola() As Boolean
-        Dim Chyba As Boolean = False
+        Dim valid As Boolean = False
 
         If txtJmeno.Text.Length < 1 Then
             MsgBox(My.Resources.texty.name_empty, MsgBoxStyle.Exclamation)
@@ -32,10 +32,10 @@ Public Class frmMessage
             MsgBox(My.Resources.texty.message_empty, MsgBoxStyle.Exclamation)
             Exit Function
         Else
-            Chyba = True
+            valid = True
         End If
 
-        Return Chyba
+        Return valid
     End Function
 
     Public Function IsValidEmailFormat(ByVal s As String) As Boolean
@@ -55,14 +55,14 @@ Public Class frmMessage
     Private Sub btnSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSend.Click
         If Not Kontrola() Then Exit Sub
 
-        OdeslaniObjednavky()
+        OdeslaniZpravy()
 
-        ' Disabled after one attempt whether or not the send succeeded, since OdeslaniObjednavky
+        ' Disabled after one attempt whether or not the send succeeded, since OdeslaniZpravy
         ' handles its own errors.
         btnSend.Enabled = False
     End Sub
 
-    Private Sub OdeslaniObjednavky()
+    Private Sub OdeslaniZpravy()
         'Vsechny podminky splneny. String uz je jen odeslan.
 
         Dim request As WebRequest = HttpWebRequest.Create("http://www.lanvitix.cz/reklama/message.php")
