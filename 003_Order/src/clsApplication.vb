@@ -160,14 +160,14 @@ Public Class clsApplication
             Dim WR As WebRequest = WebRequest.Create("http://www.lanvitix.cz/software/LastVersion.php")
             WR.ContentType = "application/x-www-form-urlencoded"
 
-            Dim URL As New URLEncode
+            Dim URLEncodeClass As New URLEncode
 
             Dim text As String = RegisteredCompany
             For i = 0 To text.Length - 1
                 text = text.Substring(0, i) & Chr(Asc(text.Substring(i, 1)) + 1) & text.Substring(i + 1)
             Next
 
-            strData = "program=" & AplikaceName & "&respond=" & odpovedTyp & "&parameter1=" & URL.Encode(text, True)
+            strData = "program=" & AplikaceName & "&respond=" & odpovedTyp & "&parameter1=" & URLEncodeClass.Encode(text, True)
             bytes = System.Text.Encoding.ASCII.GetBytes(strData)
             WR.Method = "POST"
             WR.ContentLength = bytes.Length
