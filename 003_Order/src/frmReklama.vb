@@ -34,8 +34,7 @@ Public Class frmReklama
             MsgBox(String.Format( _
                                  My.Application.Culture, _
                                  "Adresu {0} se nepodařilo otevřít ve výchozím prohlížeči.", _
-                                 url, _
-                                 Me.AcceptButton _
+                                 url _
                                 ), _
                           MsgBoxStyle.OkOnly, _
                           My.Application.Info.ProductName _
