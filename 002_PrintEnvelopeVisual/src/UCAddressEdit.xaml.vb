@@ -485,10 +485,10 @@ Public Class UCAddressEdit
     Sub ExecuteManagerAddress()
         ' The move dialog can shift addresses between groups, so the whole group list is reloaded
         ' afterwards whatever the dialog returned.
-        Dim fram As New frmAddressMove
-        fram.ShowDialog()
+        Dim frm As New frmAddressMove
+        frm.ShowDialog()
         ' A Windows Forms form shown with ShowDialog is not disposed on close.
-        fram.Dispose()
+        frm.Dispose()
         Dim tmpAddressGroup As New C_AddressGroupEng
         SeznamAddressGroup = tmpAddressGroup.GetAddressGroupAll
     End Sub

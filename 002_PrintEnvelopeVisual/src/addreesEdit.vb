@@ -40,17 +40,17 @@ Public Class addreesEdit
     End Function
 
     Private Sub btnAddGroup_Click(sender As System.Object, e As System.EventArgs) Handles btnAddGroup.Click
-        Dim oNewIGroup As New C_AddressGroup
+        Dim oNewGroup As New C_AddressGroup
         Dim fNewGroup As New frmAddressGroup
-        oNewIGroup.IsNew = True
-        fNewGroup.oAddressGroup = oNewIGroup
+        oNewGroup.IsNew = True
+        fNewGroup.oAddressGroup = oNewGroup
         fNewGroup.ModeForm = frmAddressGroup.mode.Add
         fNewGroup.oSeznamAddressGroup = oSeznamAddressGroup
         If fNewGroup.ShowDialog() = DialogResult.OK Then
-            oSeznamAddressGroup.Add(oNewIGroup)
-            oNewIGroup.Parent = oSeznamAddressGroup
-            oNewIGroup.Update()
-            TreeView1.Nodes.Add(oNewIGroup.AddressGroup_ID, oNewIGroup.GroupName)
+            oSeznamAddressGroup.Add(oNewGroup)
+            oNewGroup.Parent = oSeznamAddressGroup
+            oNewGroup.Update()
+            TreeView1.Nodes.Add(oNewGroup.AddressGroup_ID, oNewGroup.GroupName)
         End If
         fNewGroup.Dispose()
     End Sub
@@ -323,15 +323,15 @@ Public Class addreesEdit
     ''' Copy is offered.
     ''' </summary>
     Private Sub TreeView1_ItemDrag(sender As System.Object, e As System.Windows.Forms.ItemDragEventArgs) Handles TreeView1.ItemDrag
-        Dim oAdress As C_Address
+        Dim oAddress As C_Address
         Dim oAddressGroup As C_AddressGroup
 
         If e.Item.Level <> 1 Then Exit Sub
 
         For Each oAddressGroup In oSeznamAddressGroup
-            For Each oAdress In oAddressGroup.SeznamAdres
-                If oAdress.Address_ID = e.Item.Name Then
-                    DoDragDrop(oAdress, DragDropEffects.Copy)
+            For Each oAddress In oAddressGroup.SeznamAdres
+                If oAddress.Address_ID = e.Item.Name Then
+                    DoDragDrop(oAddress, DragDropEffects.Copy)
                     Exit Sub
                 End If
             Next
@@ -344,7 +344,7 @@ Public Class addreesEdit
     ''' OK result the whole tree is rebuilt from a fresh load, and selection and expansion are lost.
     ''' </summary>
     Private Sub btnImport_Click(sender As System.Object, e As System.EventArgs) Handles btnImport.Click
-        Dim oFImoport As New frmImport
+        Dim oFImport As New frmImport
         Dim Vysl As DialogResult
        
         Me.OpenFileDialog1.Filter = "csv files|; *.csv"
@@ -356,14 +356,14 @@ Public Class addreesEdit
 
         If Vysl = DialogResult.OK Then
 
-            oFImoport.FileName = OpenFileDialog1.FileName
-            oFImoport.GROUP = SelectedFolder
-            If oFImoport.ShowDialog = DialogResult.OK Then
+            oFImport.FileName = OpenFileDialog1.FileName
+            oFImport.GROUP = SelectedFolder
+            If oFImport.ShowDialog = DialogResult.OK Then
                 Me.TreeView1.Nodes.Clear()
-                addreesEdit_Load(oFImoport, e)
+                addreesEdit_Load(oFImport, e)
             End If
         End If
-        oFImoport.Dispose()
+        oFImport.Dispose()
     End Sub
 
     Private Sub btnExport_Click(sender As System.Object, e As System.EventArgs) Handles btnExport.Click

@@ -64,7 +64,7 @@ Public Class frmAddress
 
             Try
 
-                getFildControl(x).Visible = True
+                getFieldControl(x).Visible = True
             Catch ex As Exception
 
             End Try
@@ -74,7 +74,7 @@ Public Class frmAddress
 
             Try
 
-                getFildControl(x).Required = False
+                getFieldControl(x).Required = False
             Catch ex As Exception
 
             End Try
@@ -113,18 +113,18 @@ Public Class frmAddress
 
                 Case Else
                     Try
-                        With getFildControl(sRadka)
+                        With getFieldControl(sRadka)
                             ' iLeftLimit stays 1, so a 200x30 field in column 2, row 1 lands at
                             ' (415, 45).
                             .Location = New Point(10 + (iColCount * iWidthAI) + (iLeftLimit * 5), (10 + (iRowCount * iHeightAI)) + 5)
                             ' Tab order follows the format order, starting at 10.
-                            getFildControl(sRadka).TabIndex = iTopLimit
+                            getFieldControl(sRadka).TabIndex = iTopLimit
                             iTopLimit += 1
                         End With
                         ' iMaxYPosC tracks the right edge and iMaxXPosC the bottom edge. They
                         ' become the group box width and height, with minimums of 578 and 218.
-                        iMaxYPosC = Math.Max(getFildControl(sRadka).Location.X + iWidthAI, iMaxYPosC)
-                        iMaxXPosC = Math.Max(getFildControl(sRadka).Location.Y + iHeightAI, iMaxXPosC)
+                        iMaxYPosC = Math.Max(getFieldControl(sRadka).Location.X + iWidthAI, iMaxYPosC)
+                        iMaxXPosC = Math.Max(getFieldControl(sRadka).Location.Y + iHeightAI, iMaxXPosC)
 
                         iColCount = iColCount + 1
                     Catch ex As Exception
@@ -155,7 +155,7 @@ Public Class frmAddress
         End If
     End Sub
 
-    Private Function getFildControl(textID As String) As AddressItem
+    Private Function getFieldControl(textID As String) As AddressItem
 
         ' Angle brackets are stripped, so "<LOCALITY>" and "LOCALITY" both find aiLOCALITY. The
         ' result is Nothing when no control matches.
@@ -170,7 +170,7 @@ Public Class frmAddress
 
             Try
 
-                getFildControl(aiI.Key).TextField = oItem(aiI.Key)
+                getFieldControl(aiI.Key).TextField = oItem(aiI.Key)
             Catch ex As Exception
 
             End Try
@@ -182,7 +182,7 @@ Public Class frmAddress
         oItem.PRINT_COUNTRY = Me.chkPrintCountry.Checked
         ' Every name in PolePrvku needs a matching control, because there is no catch here.
         For Each Polozka As String In oItem.PolePrvku
-            oItem(Polozka) = getFildControl(Polozka).TextField
+            oItem(Polozka) = getFieldControl(Polozka).TextField
         Next
     End Sub
 
