@@ -489,8 +489,8 @@ Public Class UCAddressEdit
         frm.ShowDialog()
         ' A Windows Forms form shown with ShowDialog is not disposed on close.
         frm.Dispose()
-        Dim tmpAddressGroup As New C_AddressGroupEng
-        SeznamAddressGroup = tmpAddressGroup.GetAddressGroupAll
+        Dim tmpAddressGroupEng As New C_AddressGroupEng
+        SeznamAddressGroup = tmpAddressGroupEng.GetAddressGroupAll
     End Sub
     Function CanManagerAddress() As Boolean
         Return True

@@ -83,7 +83,7 @@ Public Class frmAddress
         Dim iRowCount As Integer = 0
         Dim iColCount As Integer = 0
         Dim iLeftLimit As Integer = 1
-        Dim iTopLimit As Integer = 10
+        Dim iTabIndex As Integer = 10
         Dim iWidthAI As Integer
         Dim iHeightAI As Integer
 
@@ -91,8 +91,8 @@ Public Class frmAddress
         iHeightAI = aiCOMPANY.Height
 
 
-        Dim iMaxYPosC As Integer = 300
-        Dim iMaxXPosC As Integer = 200
+        Dim iMaxXPosC As Integer = 300
+        Dim iMaxYPosC As Integer = 200
         ' Each pass takes the first <TOKEN> and cuts it and any text before it off the format. For
         ' "<NAME><SURNAME><BR><STREET_NAME>", NAME and SURNAME fill row 0 and STREET_NAME starts
         ' row 1.
@@ -118,13 +118,13 @@ Public Class frmAddress
                             ' (415, 45).
                             .Location = New Point(10 + (iColCount * iWidthAI) + (iLeftLimit * 5), (10 + (iRowCount * iHeightAI)) + 5)
                             ' Tab order follows the format order, starting at 10.
-                            getFieldControl(sRadka).TabIndex = iTopLimit
-                            iTopLimit += 1
+                            getFieldControl(sRadka).TabIndex = iTabIndex
+                            iTabIndex += 1
                         End With
-                        ' iMaxYPosC tracks the right edge and iMaxXPosC the bottom edge. They
+                        ' iMaxXPosC tracks the right edge and iMaxYPosC the bottom edge. They
                         ' become the group box width and height, with minimums of 578 and 218.
-                        iMaxYPosC = Math.Max(getFieldControl(sRadka).Location.X + iWidthAI, iMaxYPosC)
-                        iMaxXPosC = Math.Max(getFieldControl(sRadka).Location.Y + iHeightAI, iMaxXPosC)
+                        iMaxXPosC = Math.Max(getFieldControl(sRadka).Location.X + iWidthAI, iMaxXPosC)
+                        iMaxYPosC = Math.Max(getFieldControl(sRadka).Location.Y + iHeightAI, iMaxYPosC)
 
                         iColCount = iColCount + 1
                     Catch ex As Exception
@@ -134,8 +134,8 @@ Public Class frmAddress
             End Select
             sForma = sForma.Substring(xPos + 1)
         Loop
-        gbFields.Height = Math.Max(iMaxXPosC + 10, 218)
-        gbFields.Width = Math.Max(iMaxYPosC + 10, 578)
+        gbFields.Height = Math.Max(iMaxYPosC + 10, 218)
+        gbFields.Width = Math.Max(iMaxXPosC + 10, 578)
         gbNahledAdresy.Top = gbFields.Top + gbFields.Height + 10
         btnCancel.Top = gbNahledAdresy.Top + gbNahledAdresy.Height + 10
         btnOK.Top = btnCancel.Top

@@ -70,21 +70,21 @@ Public Class frmAddressMove
     Private Sub btnLeftToRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLeftToRight.Click
         Dim psql As New PrintEnvelopeVisual.DBAddress
         Dim oAddress As C_Address
-        Dim oAddreesEdit As C_AddressGroup
+        Dim oDestinFolder As C_AddressGroup
         oAddress = AddreesEdit1.SelectedAddress
-        oAddreesEdit = AddreesEdit2.SelectedFolder
-        Dim oNaplneneAddressEdit As C_AddressGroup
+        oDestinFolder = AddreesEdit2.SelectedFolder
+        Dim oSourceFolder As C_AddressGroup
 
         ' Taken before any browser is updated, so the old group ID is known.
-        oNaplneneAddressEdit = oAddress.ParentList.ParentGroup
+        oSourceFolder = oAddress.ParentList.ParentGroup
 
 
         ' The database changes first; if ZmenaSkupiny throws, neither browser is touched.
-        psql.ZmenaSkupiny(oAddress.Address_ID, oAddreesEdit.AddressGroup_ID)
+        psql.ZmenaSkupiny(oAddress.Address_ID, oDestinFolder.AddressGroup_ID)
 
         ' Both browsers get the same old and new group IDs.
-        AddreesEdit1.PresunAdresuDoSlozky(oAddress.Address_ID, oNaplneneAddressEdit.AddressGroup_ID, oAddreesEdit.AddressGroup_ID)
-        AddreesEdit2.PresunAdresuDoSlozky(oAddress.Address_ID, oNaplneneAddressEdit.AddressGroup_ID, oAddreesEdit.AddressGroup_ID)
+        AddreesEdit1.PresunAdresuDoSlozky(oAddress.Address_ID, oSourceFolder.AddressGroup_ID, oDestinFolder.AddressGroup_ID)
+        AddreesEdit2.PresunAdresuDoSlozky(oAddress.Address_ID, oSourceFolder.AddressGroup_ID, oDestinFolder.AddressGroup_ID)
     End Sub
 
     ''' <summary>
@@ -93,17 +93,17 @@ Public Class frmAddressMove
     Private Sub btnRigtToLeft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRigtToLeft.Click
         Dim psql As New PrintEnvelopeVisual.DBAddress
         Dim oAddress As C_Address
-        Dim oAddreesEdit As C_AddressGroup
+        Dim oDestinFolder As C_AddressGroup
         oAddress = AddreesEdit2.SelectedAddress
-        oAddreesEdit = AddreesEdit1.SelectedFolder
-        Dim oNaplneneAddressEdit As C_AddressGroup
+        oDestinFolder = AddreesEdit1.SelectedFolder
+        Dim oSourceFolder As C_AddressGroup
 
-        oNaplneneAddressEdit = oAddress.ParentList.ParentGroup
+        oSourceFolder = oAddress.ParentList.ParentGroup
 
 
-        psql.ZmenaSkupiny(oAddress.Address_ID, oAddreesEdit.AddressGroup_ID)
+        psql.ZmenaSkupiny(oAddress.Address_ID, oDestinFolder.AddressGroup_ID)
 
-        AddreesEdit1.PresunAdresuDoSlozky(oAddress.Address_ID, oNaplneneAddressEdit.AddressGroup_ID, oAddreesEdit.AddressGroup_ID)
-        AddreesEdit2.PresunAdresuDoSlozky(oAddress.Address_ID, oNaplneneAddressEdit.AddressGroup_ID, oAddreesEdit.AddressGroup_ID)
+        AddreesEdit1.PresunAdresuDoSlozky(oAddress.Address_ID, oSourceFolder.AddressGroup_ID, oDestinFolder.AddressGroup_ID)
+        AddreesEdit2.PresunAdresuDoSlozky(oAddress.Address_ID, oSourceFolder.AddressGroup_ID, oDestinFolder.AddressGroup_ID)
     End Sub
 End Class

@@ -86,12 +86,12 @@ Public Class frmImport
         ok = True
         If DataGridView1.RowCount < 1 Then ok = False
         If DataGridView1.ColumnCount < 1 Then ok = False
-        Dim jmenoPolicko As Integer = 0
+        Dim delkaTextu As Integer = 0
         For Each field As TextBox In oControlsField
-            jmenoPolicko += field.TextLength
+            delkaTextu += field.TextLength
         Next
         ' Next stays disabled until at least one field has been mapped.
-        If jmenoPolicko <= 1 Then ok = False
+        If delkaTextu <= 1 Then ok = False
         btnNext1.Enabled = ok
     End Sub
 
@@ -208,10 +208,10 @@ Public Class frmImport
         'joining data
         Dim row As DataRow
         Dim stav As New C_StateEng
-        Dim vychoziZeme As C_SeznamStatu
+        Dim seznamStatu As C_SeznamStatu
         ' One default country ID is applied to every imported row.
-        vychoziZeme = stav.GetStateAll()
-        vychoziZemeId = vychoziZeme.VychoziZeme.ID_STATE
+        seznamStatu = stav.GetStateAll()
+        vychoziZemeId = seznamStatu.VychoziZeme.ID_STATE
 
         For Each dtRow As DataGridViewRow In DataGridView2.SelectedRows
 

@@ -504,14 +504,14 @@ Public Class ViewModelObalky
         newEnvelope.IsNew = True
         newEnvelope.IsEdit = False
 
-        Dim orig As frmEnvelope = New frmEnvelope
-        orig.Obalka = newEnvelope
+        Dim frm As frmEnvelope = New frmEnvelope
+        frm.Obalka = newEnvelope
 
-        orig.ShowDialog()
+        frm.ShowDialog()
 
         ' It is only added, stored and selected when the form is confirmed. Selecting it last
         ' makes it the remembered template.
-        If orig.DialogResult = True Then
+        If frm.DialogResult = True Then
             Me.SeznamObalek.Add(newEnvelope)
             newEnvelope.Update()
             Me.SelectedEnvelope = newEnvelope
