@@ -42,9 +42,9 @@ Public Class frmObalky
 
 
         ' Dash pattern of 1 drawn, 2 skipped, in stroke thickness units, shared by all guides.
-        Dim l As New List(Of Double)
-        l.Add(1)
-        l.Add(2)
+        Dim dashPattern As New List(Of Double)
+        dashPattern.Add(1)
+        dashPattern.Add(2)
 
         Path1 = New Line
         Path2 = New Line
@@ -58,28 +58,28 @@ Public Class frmObalky
 
         Path1.Width = DesigningCanvas.Width
         Path1.Height = DesigningCanvas.Height
-        Path1.StrokeDashArray = New DoubleCollection(l)
+        Path1.StrokeDashArray = New DoubleCollection(dashPattern)
 
         Path2.Width = DesigningCanvas.Width
         Path2.Height = DesigningCanvas.Height
-        Path2.StrokeDashArray = New DoubleCollection(l)
+        Path2.StrokeDashArray = New DoubleCollection(dashPattern)
 
         Path3.Width = DesigningCanvas.Width
         Path3.Height = DesigningCanvas.Height
-        Path3.StrokeDashArray = New DoubleCollection(l)
+        Path3.StrokeDashArray = New DoubleCollection(dashPattern)
 
         Path4.Width = DesigningCanvas.Width
         Path4.Height = DesigningCanvas.Height
-        Path4.StrokeDashArray = New DoubleCollection(l)
+        Path4.StrokeDashArray = New DoubleCollection(dashPattern)
 
 
         FirstPosition = New Rectangle
         FirstPosition.Stroke = Brushes.DarkGray
-        FirstPosition.StrokeDashArray = New DoubleCollection(l)
+        FirstPosition.StrokeDashArray = New DoubleCollection(dashPattern)
 
         CurrentPosition = New Rectangle
         CurrentPosition.Stroke = Brushes.DarkGray
-        CurrentPosition.StrokeDashArray = New DoubleCollection(l)
+        CurrentPosition.StrokeDashArray = New DoubleCollection(dashPattern)
 
         ' Guides are added after the XAML children, so they are drawn above the print areas.
         DesigningCanvas.Children.Add(Path1)

@@ -425,12 +425,12 @@ Public Class UCAddressEdit
     End Property
     Sub ExecuteImportAddress()
         Dim frm As New frmImport
-        Dim fsv As New OpenFileDialog
-        fsv.Filter = "csv files|; *.csv"
-        fsv.Title = "Select a csv file"
-        fsv.FileName = ""
-        If fsv.ShowDialog() = Forms.DialogResult.OK Then
-            frm.FileName = fsv.FileName
+        Dim oFileDialog As New OpenFileDialog
+        oFileDialog.Filter = "csv files|; *.csv"
+        oFileDialog.Title = "Select a csv file"
+        oFileDialog.FileName = ""
+        If oFileDialog.ShowDialog() = Forms.DialogResult.OK Then
+            frm.FileName = oFileDialog.FileName
             frm.GROUP = SelectedAddressGroup
             ' After a confirmed import, the group's addresses are reloaded.
             If frm.ShowDialog = Forms.DialogResult.OK Then
@@ -529,12 +529,12 @@ Public Class UCAddressEdit
     End Sub
 
     Private Sub btnFont_Click(sender As Object, e As RoutedEventArgs) Handles btnFont.Click
-        Dim fsv As FontDialog
-        fsv = New FontDialog()
+        Dim oFontDialog As FontDialog
+        oFontDialog = New FontDialog()
         ' The current font is the dialog's starting choice; on Cancel it stays unchanged.
-        fsv.Font = FontAdresyRecipient
-        If fsv.ShowDialog() = DialogResult.OK Then
-            FontAdresyRecipient = fsv.Font
+        oFontDialog.Font = FontAdresyRecipient
+        If oFontDialog.ShowDialog() = DialogResult.OK Then
+            FontAdresyRecipient = oFontDialog.Font
         End If
     End Sub
 End Class

@@ -24,11 +24,11 @@ Public Class frmAddressSearch
 
         ' collect the addresses of all groups into one list
         tmpList.Clear()
-        For Each grupi As C_AddressGroup In oSeznamAddressGroup
-            For Each kursi As C_Address In grupi.SeznamAdres
-                tmpList.Add(kursi)
-            Next kursi
-        Next grupi
+        For Each oGroup As C_AddressGroup In oSeznamAddressGroup
+            For Each oAddress As C_Address In oGroup.SeznamAdres
+                tmpList.Add(oAddress)
+            Next oAddress
+        Next oGroup
 
         ' sort by company and surname
         tmpList.Sort(Function(x, y) (x.COMPANY & x.SURNAME).CompareTo(y.COMPANY & y.SURNAME))
@@ -41,30 +41,30 @@ Public Class frmAddressSearch
 
     Private Sub Filtruj()
         pList.Clear()
-        For Each kursi As C_Address In tmpList
+        For Each oAddress As C_Address In tmpList
             ' a search pattern has been typed into the text box
             If Me.txtSearchField.Text.Length > 0 Then
 
                 ' case insensitive search
-                If kursi.COMPANY.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
-                Or kursi.NAME.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
-                Or kursi.SURNAME.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
-                Or kursi.STREET_NAME.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
-                Or kursi.ADDRESSROW1.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
-                Or kursi.ADDRESSROW2.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
-                Or kursi.ADDRESSROW3.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
-                Or kursi.ADDRESSROW4.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
-                Or kursi.ADDRESSROW5.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
-                Or kursi.LOCALITY.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 Then
-                    pList.Add(kursi)
+                If oAddress.COMPANY.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
+                Or oAddress.NAME.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
+                Or oAddress.SURNAME.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
+                Or oAddress.STREET_NAME.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
+                Or oAddress.ADDRESSROW1.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
+                Or oAddress.ADDRESSROW2.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
+                Or oAddress.ADDRESSROW3.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
+                Or oAddress.ADDRESSROW4.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
+                Or oAddress.ADDRESSROW5.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 _
+                Or oAddress.LOCALITY.IndexOf(Me.txtSearchField.Text, 0, StringComparison.CurrentCultureIgnoreCase) > -1 Then
+                    pList.Add(oAddress)
                 End If
 
             Else
                 ' empty search pattern, show everything
-                pList.Add(kursi)
+                pList.Add(oAddress)
 
             End If
-        Next kursi
+        Next oAddress
 
     End Sub
 

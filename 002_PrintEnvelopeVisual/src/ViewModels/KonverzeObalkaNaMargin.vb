@@ -10,7 +10,7 @@ Public Class KonverzeObalkaNaMarginSender
     Implements IValueConverter
 
     Public Function Convert(value As Object, targetType As System.Type, parameter As Object, culture As System.Globalization.CultureInfo) As Object Implements System.Windows.Data.IValueConverter.Convert
-        Dim MerPageite As Double
+        Dim Meritko As Double
         Dim SizeMer As Integer
         Dim o As C_Envelope = value
         If o.PageSizeWidth > o.PageSizeHeight Then
@@ -19,11 +19,11 @@ Public Class KonverzeObalkaNaMarginSender
             SizeMer = o.PageSizeHeight
         End If
         ' Both page sizes must be non-zero. For example, 2200 x 1100 gives 450 / 2200 ≈ 0.2045.
-        MerPageite = 450 / SizeMer
+        Meritko = 450 / SizeMer
 
         ' The order is left, top, right, bottom. At that scale, Sender_Left 300 and Sender_Top 150
         ' give "61,31,0,0".
-        Return Math.Round(MerPageite * o.Sender_Left).ToString & "," & Math.Round(MerPageite * o.Sender_Top).ToString & ",0,0"
+        Return Math.Round(Meritko * o.Sender_Left).ToString & "," & Math.Round(Meritko * o.Sender_Top).ToString & ",0,0"
     End Function
 
     ''' <summary>
