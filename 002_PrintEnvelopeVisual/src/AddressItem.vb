@@ -69,8 +69,7 @@ Public Class AddressItem
     ''' </summary>
     Public Sub ComboOptionsParser(ByVal textstring As String)
         Dim vystup As String = ""
-        Dim vrstva As String = textstring
-        Dim pole() As String = vrstva.Split("|"c)
+        Dim pole() As String = textstring.Split("|"c)
         Dim i As Integer = 0
         Dim newrow As DataRow
         Dim zmena1() As String
@@ -107,7 +106,7 @@ Public Class AddressItem
     Private Sub ComboBox1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ComboBox1.KeyUp
         If Formatovani = Formaty.PrvniZnakVelky Then
             ' Only a single-character text is upper-cased, so later letters stay as typed.
-            If sender.Text.ToString.Length = 1 Then
+            If sender.Text.Length = 1 Then
                 sender.Text = sender.Text.ToUpper
                 ' Assigning Text moves the caret, so it is put back at the end.
                 sender.Select(sender.Text.Length, 0)

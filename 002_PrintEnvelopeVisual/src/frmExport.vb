@@ -49,7 +49,7 @@ Public Class frmExport
             For Each oKeyPair As KeyValuePair(Of String, String) In oAddress.MemoryCollection
                 ' Any delimiter inside a field name or value becomes two spaces, so a field can
                 ' never split a row; nothing is quoted.
-                sHead &= oKeyPair.Key.ToString.Replace(delimiter, "  ") & delimiter
+                sHead &= oKeyPair.Key.Replace(delimiter, "  ") & delimiter
             Next
             fs.WriteLine(sHead)
             sLine = ""
@@ -61,7 +61,7 @@ Public Class frmExport
                 If oAddress IsNot Nothing Then
                     sLine = ""
                     For Each oKeyPair As KeyValuePair(Of String, String) In oAddress.MemoryCollection
-                        sLine &= oAddress(oKeyPair.Key).ToString.Replace(delimiter, "  ") & delimiter
+                        sLine &= oAddress(oKeyPair.Key).Replace(delimiter, "  ") & delimiter
                     Next
                 End If
                 fs.WriteLine(sLine)

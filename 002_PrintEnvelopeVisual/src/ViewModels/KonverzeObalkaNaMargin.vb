@@ -30,8 +30,7 @@ Public Class KonverzeObalkaNaMarginSender
     ''' Works one way only and always returns Nothing.
     ''' </summary>
     Public Function ConvertBack(value As Object, targetType As System.Type, parameter As Object, culture As System.Globalization.CultureInfo) As Object Implements System.Windows.Data.IValueConverter.ConvertBack
-        Dim c As C_Envelope = Nothing
-        Return c
+        Return Nothing
     End Function
 End Class
 

@@ -291,12 +291,8 @@ Public Class ViewModelObalky
 
 
         ' The image is read from Setting.PathLogoFile; the path argument is not used.
-        Dim retval As System.Drawing.Image
         'From File
-        retval = System.Drawing.Image.FromFile(Setting.PathLogoFile)
-
-
-        Return retval
+        Return System.Drawing.Image.FromFile(Setting.PathLogoFile)
     End Function
     'Image Pozice
 
