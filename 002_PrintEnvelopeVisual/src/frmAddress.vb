@@ -166,11 +166,11 @@ Public Class frmAddress
     Private Sub ItemToForm()
         StateSelection1.SelectState = oItem.State
         chkPrintCountry.Checked = oItem.PRINT_COUNTRY
-        For Each aiI As KeyValuePair(Of String, String) In oItem.MemoryCollection
+        For Each oKeyPair As KeyValuePair(Of String, String) In oItem.MemoryCollection
 
             Try
 
-                getFieldControl(aiI.Key).TextField = oItem(aiI.Key)
+                getFieldControl(oKeyPair.Key).TextField = oItem(oKeyPair.Key)
             Catch ex As Exception
 
             End Try
