@@ -64,7 +64,7 @@ Public Class frmAddress
 
             Try
 
-                getFildControl(x).Visible = True
+                getFieldControl(x).Visible = True
             Catch ex As Exception
 
             End Try
@@ -74,7 +74,7 @@ Public Class frmAddress
 
             Try
 
-                getFildControl(x).Required = False
+                getFieldControl(x).Required = False
             Catch ex As Exception
 
             End Try
@@ -83,7 +83,7 @@ Public Class frmAddress
         Dim iRowCount As Integer = 0
         Dim iColCount As Integer = 0
         Dim iLeftLimit As Integer = 1
-        Dim iTopLimit As Integer = 10
+        Dim iTabIndex As Integer = 10
         Dim iWidthAI As Integer
         Dim iHeightAI As Integer
 
@@ -91,8 +91,8 @@ Public Class frmAddress
         iHeightAI = aiCOMPANY.Height
 
 
-        Dim iMaxYPosC As Integer = 300
-        Dim iMaxXPosC As Integer = 200
+        Dim iMaxXPosC As Integer = 300
+        Dim iMaxYPosC As Integer = 200
         ' Each pass takes the first <TOKEN> and cuts it and any text before it off the format. For
         ' "<NAME><SURNAME><BR><STREET_NAME>", NAME and SURNAME fill row 0 and STREET_NAME starts
         ' row 1.
@@ -113,18 +113,18 @@ Public Class frmAddress
 
                 Case Else
                     Try
-                        With getFildControl(sRadka)
+                        With getFieldControl(sRadka)
                             ' iLeftLimit stays 1, so a 200x30 field in column 2, row 1 lands at
                             ' (415, 45).
                             .Location = New Point(10 + (iColCount * iWidthAI) + (iLeftLimit * 5), (10 + (iRowCount * iHeightAI)) + 5)
                             ' Tab order follows the format order, starting at 10.
-                            getFildControl(sRadka).TabIndex = iTopLimit
-                            iTopLimit += 1
+                            getFieldControl(sRadka).TabIndex = iTabIndex
+                            iTabIndex += 1
                         End With
-                        ' iMaxYPosC tracks the right edge and iMaxXPosC the bottom edge. They
+                        ' iMaxXPosC tracks the right edge and iMaxYPosC the bottom edge. They
                         ' become the group box width and height, with minimums of 578 and 218.
-                        iMaxYPosC = Math.Max(getFildControl(sRadka).Location.X + iWidthAI, iMaxYPosC)
-                        iMaxXPosC = Math.Max(getFildControl(sRadka).Location.Y + iHeightAI, iMaxXPosC)
+                        iMaxXPosC = Math.Max(getFieldControl(sRadka).Location.X + iWidthAI, iMaxXPosC)
+                        iMaxYPosC = Math.Max(getFieldControl(sRadka).Location.Y + iHeightAI, iMaxYPosC)
 
                         iColCount = iColCount + 1
                     Catch ex As Exception
@@ -134,8 +134,8 @@ Public Class frmAddress
             End Select
             sForma = sForma.Substring(xPos + 1)
         Loop
-        gbFields.Height = Math.Max(iMaxXPosC + 10, 218)
-        gbFields.Width = Math.Max(iMaxYPosC + 10, 578)
+        gbFields.Height = Math.Max(iMaxYPosC + 10, 218)
+        gbFields.Width = Math.Max(iMaxXPosC + 10, 578)
         gbNahledAdresy.Top = gbFields.Top + gbFields.Height + 10
         btnCancel.Top = gbNahledAdresy.Top + gbNahledAdresy.Height + 10
         btnOK.Top = btnCancel.Top
@@ -155,7 +155,7 @@ Public Class frmAddress
         End If
     End Sub
 
-    Private Function getFildControl(textID As String) As AddressItem
+    Private Function getFieldControl(textID As String) As AddressItem
 
         ' Angle brackets are stripped, so "<LOCALITY>" and "LOCALITY" both find aiLOCALITY. The
         ' result is Nothing when no control matches.
@@ -166,11 +166,11 @@ Public Class frmAddress
     Private Sub ItemToForm()
         StateSelection1.SelectState = oItem.State
         chkPrintCountry.Checked = oItem.PRINT_COUNTRY
-        For Each aiI As KeyValuePair(Of String, String) In oItem.MemoryCollection
+        For Each oKeyPair As KeyValuePair(Of String, String) In oItem.MemoryCollection
 
             Try
 
-                getFildControl(aiI.Key).TextField = oItem(aiI.Key)
+                getFieldControl(oKeyPair.Key).TextField = oItem(oKeyPair.Key)
             Catch ex As Exception
 
             End Try
@@ -182,7 +182,7 @@ Public Class frmAddress
         oItem.PRINT_COUNTRY = Me.chkPrintCountry.Checked
         ' Every name in PolePrvku needs a matching control, because there is no catch here.
         For Each Polozka As String In oItem.PolePrvku
-            oItem(Polozka) = getFildControl(Polozka).TextField
+            oItem(Polozka) = getFieldControl(Polozka).TextField
         Next
     End Sub
 

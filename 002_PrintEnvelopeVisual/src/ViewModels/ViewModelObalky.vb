@@ -291,12 +291,8 @@ Public Class ViewModelObalky
 
 
         ' The image is read from Setting.PathLogoFile; the path argument is not used.
-        Dim retval As System.Drawing.Image
         'From File
-        retval = System.Drawing.Image.FromFile(Setting.PathLogoFile)
-
-
-        Return retval
+        Return System.Drawing.Image.FromFile(Setting.PathLogoFile)
     End Function
     'Image Pozice
 
@@ -504,14 +500,14 @@ Public Class ViewModelObalky
         newEnvelope.IsNew = True
         newEnvelope.IsEdit = False
 
-        Dim orig As frmEnvelope = New frmEnvelope
-        orig.Obalka = newEnvelope
+        Dim frm As frmEnvelope = New frmEnvelope
+        frm.Obalka = newEnvelope
 
-        orig.ShowDialog()
+        frm.ShowDialog()
 
         ' It is only added, stored and selected when the form is confirmed. Selecting it last
         ' makes it the remembered template.
-        If orig.DialogResult = True Then
+        If frm.DialogResult = True Then
             Me.SeznamObalek.Add(newEnvelope)
             newEnvelope.Update()
             Me.SelectedEnvelope = newEnvelope
@@ -540,7 +536,6 @@ Public Class ViewModelObalky
     Public Sub ExecuteDeleteEnvelope()
         Dim envDelete As C_Envelope = Me.SelectedEnvelope
 
-        ' doplněný kontrol
         If (SeznamObalek.Count < 2) Then
             MsgBox("It is Last template !!!", MsgBoxStyle.Information)
             Exit Sub
