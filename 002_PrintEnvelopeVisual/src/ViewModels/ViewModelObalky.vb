@@ -536,6 +536,7 @@ Public Class ViewModelObalky
     Public Sub ExecuteDeleteEnvelope()
         Dim envDelete As C_Envelope = Me.SelectedEnvelope
 
+        ' doplněný kontrol
         If (SeznamObalek.Count < 2) Then
             MsgBox("It is Last template !!!", MsgBoxStyle.Information)
             Exit Sub
