@@ -17,7 +17,6 @@ Public Class C_AddressEng 'řeší bussines logiku
             oRows = DS.Tables(0).Select(Nothing, Nothing, DataViewRowState.CurrentRows)
             Dim prvek As C_Address
             For Each dr As DataRow In oRows
-                prvek = New C_Address("")
                 prvek = Vrat_objekt(dr)
                 With prvek
                     .IsNew = False
@@ -45,7 +44,6 @@ Public Class C_AddressEng 'řeší bussines logiku
             oRows = DS.Tables(0).Select(Nothing, Nothing, DataViewRowState.CurrentRows)
             Dim prvek As C_Address
             For Each dr As DataRow In oRows
-                prvek = New C_Address("")
                 prvek = Vrat_objekt(dr)
                 With prvek
                     .IsNew = False

@@ -164,18 +164,14 @@ Public Class DBAddress
     ''' and the DataSet has an empty "Address" table.
     ''' </summary>
     Public Function GetAddressAll() As DataSet
-        Dim oDataSet As DataSet
-        oDataSet = FillData("GetAddressAll")
-        Return oDataSet
+        Return FillData("GetAddressAll")
     End Function
 
     ''' <summary>
     ''' Addresses whose GROUP_ID equals the given value, in the same order as GetAddressAll.
     ''' </summary>
     Public Function GetAddressByGroup_ID(ByVal GROUP_ID As String) As DataSet
-        Dim oDataSet As DataSet
-        oDataSet = FillData("GetAddressByGROUP_ID", "GROUP_ID", GROUP_ID)
-        Return oDataSet
+        Return FillData("GetAddressByGROUP_ID", "GROUP_ID", GROUP_ID)
     End Function
 
     ''' <summary>

@@ -74,9 +74,7 @@ Public Class DBAddressGroup
     End Function
 
     Public Function GetAddressGroupAll() As DataSet
-        Dim oDataSet As DataSet
-        oDataSet = FillData("GetAddressGroupAll")
-        Return oDataSet
+        Return FillData("GetAddressGroupAll")
     End Function
 
 

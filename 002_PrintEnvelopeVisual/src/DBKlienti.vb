@@ -211,7 +211,7 @@ Public Class DBPagesLabel
         Dim mytable As DataTable = New DataTable
         Dim thisRow As DataRow
 
-        Dim mytableDaneObalky As DataTable = New DataTable
+        Dim mytableDaneObalky As DataTable
 
 
         balkon.ReadXml(DBListPagesLabels_filename_old_mm)
@@ -334,13 +334,11 @@ Public Class DBStates
     Function GetSTATESAll() As DataSet
         ' Runs the "GetStatesAll" branch of FillData, which returns all states ordered by
         ' COUNTRY_NAME.
-        Dim oDataSet As DataSet = FillData("GetStatesAll")
-        Return oDataSet
+        Return FillData("GetStatesAll")
     End Function
 
     Function GetSTATESBy_ID(ByVal ID As String) As DataSet
-        Dim oDataSet As DataSet = FillData("GetStatesBy_ID", "ID_STATE", ID)
-        Return oDataSet
+        Return FillData("GetStatesBy_ID", "ID_STATE", ID)
     End Function
 
     Public Function UpdateStateFormat(ByVal ID_STATE As String, ByVal FORMAT As String) As Boolean
