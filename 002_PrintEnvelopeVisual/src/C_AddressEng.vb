@@ -10,7 +10,7 @@ Public Class C_AddressEng 'řeší bussines logiku
         ' When no data set comes back, the user is told and Nothing is returned, so callers must
         ' check for Nothing.
         If DS Is Nothing Then
-            MsgBox("Chyba při plnění daty z datové vrstvy", 0 + 64, "Chyba")
+            MsgBox("Chyba při plnění daty z datové vrstvy", MsgBoxStyle.Information, "Chyba")
             Exit Function
         Else
             Vraceny = New C_SeznamAddress
@@ -38,7 +38,7 @@ Public Class C_AddressEng 'řeší bussines logiku
         ' Adds to GROUP.SeznamAdres without clearing it, so a second call lists each record twice.
         Dim DS As DataSet = DBSeznamAdresar.GetAddressByGroup_ID(GROUP.AddressGroup_ID)
         If DS Is Nothing Then
-            MsgBox("Chyba při plnění daty z datové vrstvy", 0 + 64, "Chyba")
+            MsgBox("Chyba při plnění daty z datové vrstvy", MsgBoxStyle.Information, "Chyba")
             Exit Sub
         Else
             oRows = DS.Tables(0).Select(Nothing, Nothing, DataViewRowState.CurrentRows)

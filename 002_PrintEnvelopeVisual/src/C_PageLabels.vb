@@ -28,7 +28,7 @@ Public Class C_PageLabels
                 mvarParent = value
             Else
                 'Can't set value!
-                Err.Raise(-2147189360, Nothing, "Parent property is read-only")
+                Err.Raise(vbObjectError + 32144, Nothing, "Parent property is read-only")
             End If
         End Set
     End Property
