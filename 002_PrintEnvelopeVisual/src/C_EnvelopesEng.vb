@@ -30,7 +30,7 @@ Public Class C_EnvelopesEng
         End If
         oSeznamEnvelopes = New C_SeznamEnvelopes()
         ' CurrentRows leaves out rows that are marked deleted in the DataSet.
-        rows = DirectCast(DataEnvelopeAll, DataSet).Tables(0).[Select](Nothing, Nothing, DataViewRowState.CurrentRows)
+        rows = DataEnvelopeAll.Tables(0).Select(Nothing, Nothing, DataViewRowState.CurrentRows)
         For Each row In rows
             oEnvelope = New C_Envelope()
 

@@ -26,7 +26,7 @@ Public Class C_PageLabelsEng
             Return Nothing
         End If
         oSeznamPagesLabels = New C_SeznamPagesLabels()
-        rows = DirectCast(DataPagesLabelsAll, DataSet).Tables(0).[Select](Nothing, Nothing, DataViewRowState.CurrentRows)
+        rows = DataPagesLabelsAll.Tables(0).Select(Nothing, Nothing, DataViewRowState.CurrentRows)
         For Each row In rows
             oPageLabels = New C_PageLabels()
 

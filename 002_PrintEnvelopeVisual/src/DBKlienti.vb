@@ -250,7 +250,7 @@ Public Class DBPagesLabel
         Dim mStream As New MemoryStream()
 
         Try
-            binSerializer.Serialize(DirectCast(mStream, Stream), fnt)
+            binSerializer.Serialize(mStream, fnt)
             strSerializedFont = Convert.ToBase64String(mStream.ToArray())
         Catch
             strSerializedFont = String.Empty
