@@ -81,13 +81,13 @@ Public Class C_AddressEng 'řeší bussines logiku
         End With
         Vrat_objekt = Vraceny
     End Function
-    Private Sub TryWriteField(ByRef TemporaryOjekt As Object, ByVal Field As Object)
+    Private Sub TryWriteField(ByRef TemporaryObjekt As Object, ByVal Field As Object)
         Try
             ' IIf evaluates both arguments, so Trim also runs on DBNull; if that throws, the catch
             ' still yields "".
-            TemporaryOjekt = IIf(IsDBNull(Field), "", Trim(Field))
+            TemporaryObjekt = IIf(IsDBNull(Field), "", Trim(Field))
         Catch ex As Exception
-            TemporaryOjekt = ""
+            TemporaryObjekt = ""
         End Try
     End Sub
 End Class

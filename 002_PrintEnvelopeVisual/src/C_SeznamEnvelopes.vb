@@ -23,10 +23,10 @@ Public Class C_SeznamEnvelopes
     ''' The reference check skips the item itself, so an edited item can keep its own Page_ID.
     ''' </summary>
     Public Function IsUnique(ByRef tmpTested As C_Envelope) As Boolean
-        Dim oDictionary As C_Envelope
-        For Each oDictionary In Items
-            If Not oDictionary Is tmpTested Then
-                If oDictionary.Page_ID = tmpTested.Page_ID Then
+        Dim oEnvelope As C_Envelope
+        For Each oEnvelope In Items
+            If Not oEnvelope Is tmpTested Then
+                If oEnvelope.Page_ID = tmpTested.Page_ID Then
                     Return False
                 End If
             End If
@@ -36,11 +36,11 @@ Public Class C_SeznamEnvelopes
 
     Default Public ReadOnly Property ItemName(index As String) As C_Envelope
         Get
-            ' The loop variable is a new local that hides the field, so a lookup does not change
+            ' The loop variable is a local of its own, so a lookup does not change
             ' Envelope. Returns the first item with that Page_ID, or Nothing.
-            For Each mvarEnvelope As C_Envelope In Me.Items
-                If mvarEnvelope.Page_ID = index Then
-                    Return mvarEnvelope
+            For Each oEnvelope As C_Envelope In Me.Items
+                If oEnvelope.Page_ID = index Then
+                    Return oEnvelope
                 End If
             Next
             Return Nothing
@@ -52,10 +52,10 @@ Public Class C_SeznamEnvelopes
     ''' Saves only items with pending changes. Returns True whatever the items' own results are.
     ''' </summary>
     Public Function Update() As Boolean
-        Dim oOdesilatel As C_Envelope
-        For Each oOdesilatel In Me.Items
-            If oOdesilatel.Dirty Then
-                oOdesilatel.Update()
+        Dim oEnvelope As C_Envelope
+        For Each oEnvelope In Me.Items
+            If oEnvelope.Dirty Then
+                oEnvelope.Update()
             End If
         Next
         Return True

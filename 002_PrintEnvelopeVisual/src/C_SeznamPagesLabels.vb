@@ -4,10 +4,10 @@ Public Class C_SeznamPagesLabels
     Inherits ObservableCollection(Of C_PageLabels)
 
     Public Function IsUnique(ByRef tmpTested As C_PageLabels) As Boolean
-        Dim oDictionary As C_PageLabels
-        For Each oDictionary In Items
-            If Not oDictionary Is tmpTested Then
-                If oDictionary.Page_ID = tmpTested.Page_ID Then
+        Dim oPage As C_PageLabels
+        For Each oPage In Items
+            If Not oPage Is tmpTested Then
+                If oPage.Page_ID = tmpTested.Page_ID Then
                     Return False
                 End If
             End If
@@ -35,9 +35,9 @@ Public Class C_SeznamPagesLabels
     Default Public ReadOnly Property ItemName(index As String) As C_PageLabels
         Get
             ' Returns the first item with the given Page_ID, or Nothing.
-            For Each mvarDictionary As C_PageLabels In Me.Items
-                If mvarDictionary.Page_ID = index Then
-                    Return mvarDictionary
+            For Each oPage As C_PageLabels In Me.Items
+                If oPage.Page_ID = index Then
+                    Return oPage
                 End If
             Next
             Return Nothing

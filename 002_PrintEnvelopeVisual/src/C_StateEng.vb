@@ -121,13 +121,13 @@ Public Class C_StateEng
     ''' and raises PropertyChanged. DBNull becomes "" and other values are trimmed. On failure the
     ''' prior value is written back and False is returned; callers ignore the result.
     ''' </summary>
-    Private Function TryWriteField(ByRef TemporaryOjekt As Object, ByVal Field As Object) As Boolean
+    Private Function TryWriteField(ByRef TemporaryObjekt As Object, ByVal Field As Object) As Boolean
 
 
         TryWriteField = True
 
         Try
-            TemporaryOjekt = If(IsDBNull(Field) = True, "", Trim(Field))
+            TemporaryObjekt = If(IsDBNull(Field) = True, "", Trim(Field))
         Catch ex As Exception
             TryWriteField = False
         End Try

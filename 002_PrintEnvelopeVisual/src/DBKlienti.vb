@@ -207,19 +207,19 @@ Public Class DBPagesLabel
     Private Function PrevodTabulkyZ_MM_na_100Inch() As Boolean
 
 
-        Dim balkon As DataSet = New DataSet
+        Dim oDataSetMM As DataSet = New DataSet
         Dim mytable As DataTable = New DataTable
         Dim thisRow As DataRow
 
-        Dim mytableDaneObalky As DataTable
+        Dim mytablePagesLabels As DataTable
 
 
-        balkon.ReadXml(DBListPagesLabels_filename_old_mm)
+        oDataSetMM.ReadXml(DBListPagesLabels_filename_old_mm)
 
-        mytableDaneObalky = balkon.Tables("PagesLabels")
+        mytablePagesLabels = oDataSetMM.Tables("PagesLabels")
 
         ' The font column is copied unchanged, because the font object carries its own units.
-        For Each thisRow In mytableDaneObalky.Rows
+        For Each thisRow In mytablePagesLabels.Rows
 
             ' Converts millimetres to hundredths of an inch, e.g. a 210 mm width becomes 210 /
             ' 25.4 * 100 = 826.77. The result is not rounded, so fractional values go into the new
@@ -236,7 +236,7 @@ Public Class DBPagesLabel
 
         ' The old millimetre file stays on disk. The constructor checks the new file first, so
         ' after this write the old file is no longer read.
-        balkon.WriteXml(DBListPagesLabels_filename)
+        oDataSetMM.WriteXml(DBListPagesLabels_filename)
         Return True
     End Function
 
