@@ -465,8 +465,8 @@ Public Class C_Address
                 If ID_STATE = "" Then
                     mvarState = Nothing
                 Else
-                    Dim d As New C_StateEng
-                    mvarState = d.GetSTATE_ID(ID_STATE)
+                    Dim oStateEng As New C_StateEng
+                    mvarState = oStateEng.GetSTATE_ID(ID_STATE)
                 End If
             End If
             State = mvarState
@@ -521,9 +521,9 @@ Public Class C_Address
             If mvarID_STATE Is Nothing Then
                 ' A record without any country id gets the default country; assigning State also
                 ' fills ID_STATE from it.
-                Dim Y As New C_StateEng
-                Dim z As C_SeznamStatu = Y.GetStateAll
-                State = z.VychoziZeme
+                Dim oStateEng As New C_StateEng
+                Dim oSeznamStatu As C_SeznamStatu = oStateEng.GetStateAll
+                State = oSeznamStatu.VychoziZeme
             End If
 
             If ID_STATE.Length > 0 Then 'Dokud nevyplníme alespoň 1 prvek ze země nevypsáním tukato-Adresu se ptát nebudeme
