@@ -208,7 +208,6 @@ Public Class DBPagesLabel
 
 
         Dim oDataSetMM As DataSet = New DataSet
-        Dim mytable As DataTable = New DataTable
         Dim thisRow As DataRow
 
         Dim mytablePagesLabels As DataTable
@@ -298,7 +297,6 @@ Public Class DBStates
                     ByVal OPTION_SALUTATION As String, ByVal OPTION_STREET_TYPE As String, ByVal OPTION_PROVINCE_ABBREVIATION As String, ByVal OPTION_PROVINCE As String) As Boolean
 
         Dim fcommand As FirebirdSql.Data.FirebirdClient.FbCommand = New FirebirdSql.Data.FirebirdClient.FbCommand()
-        Dim oDataSetSTATES As DataSet = New DataSet
         ' There is no Catch, so any database error propagates to the caller. True is returned only
         ' after a successful insert.
         Try

@@ -129,8 +129,6 @@ Public Class clsCfgLabels
         Dim myConfigFileInfo As FileInfo
         Dim myDataTable As DataTable
 
-        Dim myFontConverter As New FontConverter
-
         If Len(Trim(ConfigFile)) = 0 Then
             LoadDefaultSettings()
             Exit Sub
