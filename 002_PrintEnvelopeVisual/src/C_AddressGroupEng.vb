@@ -6,8 +6,8 @@ Public Class C_AddressGroupEng
     Public Function GetAddressGroupAll() As C_SeznamAddressGroup
         Dim DB As New DBAddressGroup 'vytvoření objektu DBAddressGroup
         Dim dscGroup As DataSet 'ukládání výsledku z databáze
-        Dim SeznamAdressGroup As C_SeznamAddressGroup = Nothing 'vytvoření kolekce
-        Dim AdressRecord As C_AddressGroup 'každý jeden řádek do objektu AddressGroup
+        Dim SeznamAddressGroup As C_SeznamAddressGroup = Nothing 'vytvoření kolekce
+        Dim AddressGroupRecord As C_AddressGroup 'každý jeden řádek do objektu AddressGroup
 
 
         'volání metody objektu DBAddressGroup a předání do dataSetu
@@ -17,7 +17,7 @@ Public Class C_AddressGroupEng
         If dscGroup Is Nothing Then
             MsgBox("Chyba při plnění daty z datové vrstvy", MsgBoxStyle.Information, "Chyba")
         Else
-            SeznamAdressGroup = New C_SeznamAddressGroup
+            SeznamAddressGroup = New C_SeznamAddressGroup
 
             Dim datarows As System.Data.DataRow()
             ' CurrentRows leaves out rows marked as deleted in the DataSet.
@@ -25,8 +25,8 @@ Public Class C_AddressGroupEng
             For Each dataRow As DataRow In datarows
 
                 'vytvoření řádek po řádku
-                AdressRecord = New C_AddressGroup
-                With AdressRecord
+                AddressGroupRecord = New C_AddressGroup
+                With AddressGroupRecord
 
                     ' Group_ID is required: CStr of a DBNull throws.
                     .AddressGroup_ID = Trim(CStr(dataRow("Group_ID"))) 'přidání do seznamu
@@ -39,7 +39,7 @@ Public Class C_AddressGroupEng
                     End Try
 
                     'Načtení adres z databáze pro každý jeden záznam
-                    Call AddressToGroup(AdressRecord)
+                    Call AddressToGroup(AddressGroupRecord)
 
 
                     'doplnění ostatních vlastností
@@ -47,17 +47,17 @@ Public Class C_AddressGroupEng
                     .IsEdit = False
                     ' Parent is set before Add and only once, because a second set raises an
                     ' error.
-                    .Parent = SeznamAdressGroup
+                    .Parent = SeznamAddressGroup
                 End With
-                SeznamAdressGroup.Add(AdressRecord)
-                AdressRecord = Nothing
+                SeznamAddressGroup.Add(AddressGroupRecord)
+                AddressGroupRecord = Nothing
             Next dataRow
 
         End If
-        Return SeznamAdressGroup
+        Return SeznamAddressGroup
     End Function
     Private Sub AddressToGroup(ByRef GROUP As C_AddressGroup)
-        Dim AddressADDRESSEng As New C_AddressEng
-        Call AddressADDRESSEng.GetAddressByGROUP(GROUP)
+        Dim oAddressEng As New C_AddressEng
+        Call oAddressEng.GetAddressByGROUP(GROUP)
     End Sub
 End Class
