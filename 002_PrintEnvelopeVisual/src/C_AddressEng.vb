@@ -10,14 +10,13 @@ Public Class C_AddressEng 'řeší bussines logiku
         ' When no data set comes back, the user is told and Nothing is returned, so callers must
         ' check for Nothing.
         If DS Is Nothing Then
-            MsgBox("Chyba při plnění daty z datové vrstvy", 0 + 64, "Chyba")
+            MsgBox("Chyba při plnění daty z datové vrstvy", MsgBoxStyle.Information, "Chyba")
             Exit Function
         Else
             Vraceny = New C_SeznamAddress
             oRows = DS.Tables(0).Select(Nothing, Nothing, DataViewRowState.CurrentRows)
             Dim prvek As C_Address
             For Each dr As DataRow In oRows
-                prvek = New C_Address("")
                 prvek = Vrat_objekt(dr)
                 With prvek
                     .IsNew = False
@@ -39,13 +38,12 @@ Public Class C_AddressEng 'řeší bussines logiku
         ' Adds to GROUP.SeznamAdres without clearing it, so a second call lists each record twice.
         Dim DS As DataSet = DBSeznamAdresar.GetAddressByGroup_ID(GROUP.AddressGroup_ID)
         If DS Is Nothing Then
-            MsgBox("Chyba při plnění daty z datové vrstvy", 0 + 64, "Chyba")
+            MsgBox("Chyba při plnění daty z datové vrstvy", MsgBoxStyle.Information, "Chyba")
             Exit Sub
         Else
             oRows = DS.Tables(0).Select(Nothing, Nothing, DataViewRowState.CurrentRows)
             Dim prvek As C_Address
             For Each dr As DataRow In oRows
-                prvek = New C_Address("")
                 prvek = Vrat_objekt(dr)
                 With prvek
                     .IsNew = False
@@ -83,13 +81,13 @@ Public Class C_AddressEng 'řeší bussines logiku
         End With
         Vrat_objekt = Vraceny
     End Function
-    Private Sub TryWriteField(ByRef TemporaryOjekt As Object, ByVal Field As Object)
+    Private Sub TryWriteField(ByRef TemporaryObjekt As Object, ByVal Field As Object)
         Try
             ' IIf evaluates both arguments, so Trim also runs on DBNull; if that throws, the catch
             ' still yields "".
-            TemporaryOjekt = IIf(IsDBNull(Field), "", Trim(Field))
+            TemporaryObjekt = IIf(IsDBNull(Field), "", Trim(Field))
         Catch ex As Exception
-            TemporaryOjekt = ""
+            TemporaryObjekt = ""
         End Try
     End Sub
 End Class

@@ -207,19 +207,18 @@ Public Class DBPagesLabel
     Private Function PrevodTabulkyZ_MM_na_100Inch() As Boolean
 
 
-        Dim balkon As DataSet = New DataSet
-        Dim mytable As DataTable = New DataTable
+        Dim oDataSetMM As DataSet = New DataSet
         Dim thisRow As DataRow
 
-        Dim mytableDaneObalky As DataTable = New DataTable
+        Dim mytablePagesLabels As DataTable
 
 
-        balkon.ReadXml(DBListPagesLabels_filename_old_mm)
+        oDataSetMM.ReadXml(DBListPagesLabels_filename_old_mm)
 
-        mytableDaneObalky = balkon.Tables("PagesLabels")
+        mytablePagesLabels = oDataSetMM.Tables("PagesLabels")
 
         ' The font column is copied unchanged, because the font object carries its own units.
-        For Each thisRow In mytableDaneObalky.Rows
+        For Each thisRow In mytablePagesLabels.Rows
 
             ' Converts millimetres to hundredths of an inch, e.g. a 210 mm width becomes 210 /
             ' 25.4 * 100 = 826.77. The result is not rounded, so fractional values go into the new
@@ -236,7 +235,7 @@ Public Class DBPagesLabel
 
         ' The old millimetre file stays on disk. The constructor checks the new file first, so
         ' after this write the old file is no longer read.
-        balkon.WriteXml(DBListPagesLabels_filename)
+        oDataSetMM.WriteXml(DBListPagesLabels_filename)
         Return True
     End Function
 
@@ -250,7 +249,7 @@ Public Class DBPagesLabel
         Dim mStream As New MemoryStream()
 
         Try
-            binSerializer.Serialize(DirectCast(mStream, Stream), fnt)
+            binSerializer.Serialize(mStream, fnt)
             strSerializedFont = Convert.ToBase64String(mStream.ToArray())
         Catch
             strSerializedFont = String.Empty
@@ -298,7 +297,6 @@ Public Class DBStates
                     ByVal OPTION_SALUTATION As String, ByVal OPTION_STREET_TYPE As String, ByVal OPTION_PROVINCE_ABBREVIATION As String, ByVal OPTION_PROVINCE As String) As Boolean
 
         Dim fcommand As FirebirdSql.Data.FirebirdClient.FbCommand = New FirebirdSql.Data.FirebirdClient.FbCommand()
-        Dim oDataSetSTATES As DataSet = New DataSet
         ' There is no Catch, so any database error propagates to the caller. True is returned only
         ' after a successful insert.
         Try
@@ -334,13 +332,11 @@ Public Class DBStates
     Function GetSTATESAll() As DataSet
         ' Runs the "GetStatesAll" branch of FillData, which returns all states ordered by
         ' COUNTRY_NAME.
-        Dim oDataSet As DataSet = FillData("GetStatesAll")
-        Return oDataSet
+        Return FillData("GetStatesAll")
     End Function
 
     Function GetSTATESBy_ID(ByVal ID As String) As DataSet
-        Dim oDataSet As DataSet = FillData("GetStatesBy_ID", "ID_STATE", ID)
-        Return oDataSet
+        Return FillData("GetStatesBy_ID", "ID_STATE", ID)
     End Function
 
     Public Function UpdateStateFormat(ByVal ID_STATE As String, ByVal FORMAT As String) As Boolean
